@@ -1,0 +1,53 @@
+Partial Class FRMMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents VMap1 As vMap
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OpenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents QuitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ViewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EditToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExtraToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PrintToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents NewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents MainToolStrip As System.Windows.Forms.ToolStrip
+    Friend WithEvents NewToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents OpenToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents SaveToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents PrintToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents HelpToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents HexnumbersToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HexGridToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CenterdotsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuExportBitmap As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PageSetupToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PrintPreviewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SaveAsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents TrackBarZoom As System.Windows.Forms.TrackBar
+    Friend WithEvents CMDTrans3 As System.Windows.Forms.RadioButton
+    Friend WithEvents CMDTrans4 As System.Windows.Forms.RadioButton
+    Friend WithEvents CMDTrans2 As System.Windows.Forms.RadioButton
+    Friend WithEvents CMDTrans1 As System.Windows.Forms.RadioButton
+    Friend WithEvents CMDTrans0 As System.Windows.Forms.RadioButton
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents VBildCMD_Terrain As vBildCMD
+    Friend WithEvents VFarbCMD_Terrain As vFarbCMD
+    Friend WithEvents VListViewTerrain As vListView
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents VBreite_Hexseite As vBreite
+    Friend WithEvents VBildCMD_Hexside As vBildCMD
+    Friend WithEvents VFarbCMD_Hexside As vFarbCMD
+    Friend WithEvents VListViewHexside As vListView
+    Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
+    Friend WithEvents VBildCMD_Street2 As vBildCMD
+    Friend WithEvents VBreite_Street2 As vBreite
+    Friend WithEvents VFarbCMD_Street2 As vFarbCMD
+End Class
