@@ -40,8 +40,8 @@ Public Class FRMExportBitmap
     Private Function checkSize(ByVal multi As Single, ByRef r As Windows.Forms.RadioButton) As Boolean
 
         Dim w As Long, h As Long, s As Single
-        w = (MaxPoint.X + fHalbeRandBreite - X_RandBreite) * multi
-        h = MaxPoint.Y * multi
+        w = (Projekt.MaxPoint.X + Projekt.fHalbeRandBreite - Projekt.X_RandBreite) * multi
+        h = Projekt.MaxPoint.Y * multi
 
         ' A scale giving more than 16100 pixels in either direction is disabled.
         If w <= 16100 And h <= 16100 Then
@@ -74,8 +74,8 @@ Public Class FRMExportBitmap
   
             ' Same width formula as checkSize, so the stored size matches the size shown on the
             ' option.
-            w1 = (MaxPoint.X + fHalbeRandBreite - X_RandBreite) * multi
-            h1 = MaxPoint.Y * multi
+            w1 = (Projekt.MaxPoint.X + Projekt.fHalbeRandBreite - Projekt.X_RandBreite) * multi
+            h1 = Projekt.MaxPoint.Y * multi
             Me.multiplyer = multi
 
         Return Nothing

@@ -589,6 +589,24 @@ Partial Public Class clsHex
             Return m_RectangleF
         End Get
     End Property
+    ''' <summary>
+    ''' Places the hex: the corners of e shifted by (x, y), the centre between the middle corners,
+    ''' and the bounding box from mittelinks to mitterechts and from top to bottom.
+    ''' </summary>
+    Friend Sub makeEcken(ByVal x As Single, ByVal y As Single, ByRef e As Hexecken)
+        m_EckenArray(0) = New PointF(e.obenlinks.X + x, e.obenlinks.Y + y)
+        m_EckenArray(1) = New PointF(e.obenrechts.X + x, e.obenrechts.Y + y)
+        m_EckenArray(2) = New PointF(e.mitterechts.X + x, e.mitterechts.Y + y)
+        m_EckenArray(3) = New PointF(e.untenRechts.X + x, e.untenRechts.Y + y)
+        m_EckenArray(4) = New PointF(e.untenlinks.X + x, e.untenlinks.Y + y)
+        m_EckenArray(5) = New PointF(e.mittelinks.X + x, e.mittelinks.Y + y)
+        m_Mitte = New PointF((m_mittelinks.X + m_mitterechts.X) / 2, m_mittelinks.Y)
+        m_RectangleF = New RectangleF(m_mittelinks.X, m_obenLinks.Y, m_mitterechts.X - m_mittelinks.X, m_untenlinks.Y - m_obenLinks.Y)
+        m_Xobenlinks = New PointF(m_RectangleF.Left, m_RectangleF.Top)
+        m_XobenRechts = New PointF(m_RectangleF.Right, m_RectangleF.Top)
+        m_XuntenLinks = New PointF(m_RectangleF.Left, m_RectangleF.Bottom)
+        m_XuntenRechts = New PointF(m_RectangleF.Right, m_RectangleF.Bottom)
+    End Sub
     'Find Kreutzungspunkt
     Public Function KreutzungsPunkt(ByRef ter As clsStreet) As PointF
 

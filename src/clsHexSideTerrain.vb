@@ -128,7 +128,7 @@ Imports System.Runtime.Serialization
 
             Next i
             ' The hexside path is rebuilt after a width change.
-            Global.Projekt.make_OneHexsidePath(Me)
+            [Global].Projekt.make_OneHexsidePath(Me)
 
         End Set
     End Property
@@ -286,10 +286,10 @@ Imports System.Runtime.Serialization
 
         If m_bTexturebrush Then
 
-            gr.DrawPath(m_TexturePen(Global.Projekt.nTransparentLevel), m_Path)
+            gr.DrawPath(m_TexturePen([Global].Projekt.nTransparentLevel), m_Path)
 
         Else
-            gr.DrawPath(m_Pen(Global.Projekt.nTransparentLevel), m_Path)
+            gr.DrawPath(m_Pen([Global].Projekt.nTransparentLevel), m_Path)
 
 
         End If

@@ -732,50 +732,50 @@ Imports System.Drawing
                     ' neighbouring edges. Some are _start and some are _end, depending on how the
                     ' shared corner is oriented for that edge.
                     If bStartPunktSelected Then
-                        If m_Hex.m_NWp.HexSides(eLineType.mitte) Is Nothing = False Then
-                            If m_Hex.m_NWp.HexSides(eLineType.mitte).oHexside Is m_oHexside Then m_Hex.m_NWp.HexSides(eLineType.mitte).MovePoint(X, Y, zoom, ePunktType._end)
+                        If m_Hex.m_NWp.HexsideLines(eLineType.mitte) Is Nothing = False Then
+                            If m_Hex.m_NWp.HexsideLines(eLineType.mitte).oHexside Is m_oHexside Then m_Hex.m_NWp.HexsideLines(eLineType.mitte).MovePoint(X, Y, zoom, ePunktType._end)
                         End If
-                        If m_Hex.m_NWp.HexSides(eLineType.rechts) Is Nothing = False Then
-                            If m_Hex.m_NWp.HexSides(eLineType.rechts).oHexside Is m_oHexside Then m_Hex.m_NWp.HexSides(eLineType.rechts).MovePoint(X, Y, zoom, ePunktType._start)
+                        If m_Hex.m_NWp.HexsideLines(eLineType.rechts) Is Nothing = False Then
+                            If m_Hex.m_NWp.HexsideLines(eLineType.rechts).oHexside Is m_oHexside Then m_Hex.m_NWp.HexsideLines(eLineType.rechts).MovePoint(X, Y, zoom, ePunktType._start)
                         End If
                     Else
-                        If m_Hex.m_SWp.HexSides(eLineType.rechts) Is Nothing = False Then
-                            If m_Hex.m_SWp.HexSides(eLineType.rechts).oHexside Is m_oHexside Then m_Hex.m_SWp.HexSides(eLineType.rechts).MovePoint(X, Y, zoom, ePunktType._end)
+                        If m_Hex.m_SWp.HexsideLines(eLineType.rechts) Is Nothing = False Then
+                            If m_Hex.m_SWp.HexsideLines(eLineType.rechts).oHexside Is m_oHexside Then m_Hex.m_SWp.HexsideLines(eLineType.rechts).MovePoint(X, Y, zoom, ePunktType._end)
                         End If
-                        If m_Hex.HexSides(eLineType.mitte) Is Nothing = False Then
-                            If m_Hex.HexSides(eLineType.mitte).oHexside Is m_oHexside Then m_Hex.HexSides(eLineType.mitte).MovePoint(X, Y, zoom, ePunktType._start)
+                        If m_Hex.HexsideLines(eLineType.mitte) Is Nothing = False Then
+                            If m_Hex.HexsideLines(eLineType.mitte).oHexside Is m_oHexside Then m_Hex.HexsideLines(eLineType.mitte).MovePoint(X, Y, zoom, ePunktType._start)
                         End If
                     End If
                 Case eLineType.mitte
                     If bStartPunktSelected Then
-                        If m_Hex.m_SWp.HexSides(eLineType.rechts) Is Nothing = False Then
-                            If m_Hex.m_SWp.HexSides(eLineType.rechts).oHexside Is m_oHexside Then m_Hex.m_SWp.HexSides(eLineType.rechts).MovePoint(X, Y, zoom, ePunktType._end)
+                        If m_Hex.m_SWp.HexsideLines(eLineType.rechts) Is Nothing = False Then
+                            If m_Hex.m_SWp.HexsideLines(eLineType.rechts).oHexside Is m_oHexside Then m_Hex.m_SWp.HexsideLines(eLineType.rechts).MovePoint(X, Y, zoom, ePunktType._end)
                         End If
-                        If m_Hex.HexSides(eLineType.links) Is Nothing = False Then
-                            If m_Hex.HexSides(eLineType.links).oHexside Is m_oHexside Then m_Hex.HexSides(eLineType.links).MovePoint(X, Y, zoom, ePunktType._end)
+                        If m_Hex.HexsideLines(eLineType.links) Is Nothing = False Then
+                            If m_Hex.HexsideLines(eLineType.links).oHexside Is m_oHexside Then m_Hex.HexsideLines(eLineType.links).MovePoint(X, Y, zoom, ePunktType._end)
                         End If
                     Else
-                        If m_Hex.m_SOp.HexSides(eLineType.links) Is Nothing = False Then
-                            If m_Hex.m_SOp.HexSides(eLineType.links).oHexside Is m_oHexside Then m_Hex.m_SOp.HexSides(eLineType.links).MovePoint(X, Y, zoom, ePunktType._start)
+                        If m_Hex.m_SOp.HexsideLines(eLineType.links) Is Nothing = False Then
+                            If m_Hex.m_SOp.HexsideLines(eLineType.links).oHexside Is m_oHexside Then m_Hex.m_SOp.HexsideLines(eLineType.links).MovePoint(X, Y, zoom, ePunktType._start)
                         End If
-                        If m_Hex.HexSides(eLineType.rechts) Is Nothing = False Then
-                            If m_Hex.HexSides(eLineType.rechts).oHexside Is m_oHexside Then m_Hex.HexSides(eLineType.rechts).MovePoint(X, Y, zoom, ePunktType._start)
+                        If m_Hex.HexsideLines(eLineType.rechts) Is Nothing = False Then
+                            If m_Hex.HexsideLines(eLineType.rechts).oHexside Is m_oHexside Then m_Hex.HexsideLines(eLineType.rechts).MovePoint(X, Y, zoom, ePunktType._start)
                         End If
                     End If
                 Case eLineType.rechts
                     If bStartPunktSelected Then
-                        If m_Hex.m_SOp.HexSides(eLineType.links) Is Nothing = False Then
-                            If m_Hex.m_SOp.HexSides(eLineType.links).oHexside Is m_oHexside Then m_Hex.m_SOp.HexSides(eLineType.links).MovePoint(X, Y, zoom, ePunktType._start)
+                        If m_Hex.m_SOp.HexsideLines(eLineType.links) Is Nothing = False Then
+                            If m_Hex.m_SOp.HexsideLines(eLineType.links).oHexside Is m_oHexside Then m_Hex.m_SOp.HexsideLines(eLineType.links).MovePoint(X, Y, zoom, ePunktType._start)
                         End If
-                        If m_Hex.HexSides(eLineType.mitte) Is Nothing = False Then
-                            If m_Hex.HexSides(eLineType.mitte).oHexside Is m_oHexside Then m_Hex.HexSides(eLineType.mitte).MovePoint(X, Y, zoom, ePunktType._end)
+                        If m_Hex.HexsideLines(eLineType.mitte) Is Nothing = False Then
+                            If m_Hex.HexsideLines(eLineType.mitte).oHexside Is m_oHexside Then m_Hex.HexsideLines(eLineType.mitte).MovePoint(X, Y, zoom, ePunktType._end)
                         End If
                     Else
-                        If m_Hex.m_NOp.HexSides(eLineType.links) Is Nothing = False Then
-                            If m_Hex.m_NOp.HexSides(eLineType.links).oHexside Is m_oHexside Then m_Hex.m_NOp.HexSides(eLineType.links).MovePoint(X, Y, zoom, ePunktType._end)
+                        If m_Hex.m_NOp.HexsideLines(eLineType.links) Is Nothing = False Then
+                            If m_Hex.m_NOp.HexsideLines(eLineType.links).oHexside Is m_oHexside Then m_Hex.m_NOp.HexsideLines(eLineType.links).MovePoint(X, Y, zoom, ePunktType._end)
                         End If
-                        If m_Hex.m_NOp.HexSides(eLineType.mitte) Is Nothing = False Then
-                            If m_Hex.m_NOp.HexSides(eLineType.mitte).oHexside Is m_oHexside Then m_Hex.m_NOp.HexSides(eLineType.mitte).MovePoint(X, Y, zoom, ePunktType._start)
+                        If m_Hex.m_NOp.HexsideLines(eLineType.mitte) Is Nothing = False Then
+                            If m_Hex.m_NOp.HexsideLines(eLineType.mitte).oHexside Is m_oHexside Then m_Hex.m_NOp.HexsideLines(eLineType.mitte).MovePoint(X, Y, zoom, ePunktType._start)
                         End If
                     End If
             End Select

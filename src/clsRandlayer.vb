@@ -13,19 +13,19 @@ Imports Editor.Functions
 
     Public Overrides Sub Draw(ByRef gr As System.Drawing.Graphics)
 
-        If Not Global.Projekt.Options.opt_bMitRand Then Return
+        If Not [Global].Projekt.Options.opt_bMitRand Then Return
 
 
         ' Top and bottom edges at y = 0 and y = MaxPoint.Y, spanning MinPoint.X to MaxPoint.X.
-        gr.DrawLine(Global.Projekt.Options.opt_TopBorderPen, Global.Projekt.MinPoint.X, 0, Global.Projekt.MaxPoint.X, 0)
-        gr.DrawLine(Global.Projekt.Options.opt_TopBorderPen, Global.Projekt.MinPoint.X, Global.Projekt.MaxPoint.Y, Global.Projekt.MaxPoint.X, Global.Projekt.MaxPoint.Y)
+        gr.DrawLine([Global].Projekt.Options.opt_TopBorderPen, [Global].Projekt.MinPoint.X, 0, [Global].Projekt.MaxPoint.X, 0)
+        gr.DrawLine([Global].Projekt.Options.opt_TopBorderPen, [Global].Projekt.MinPoint.X, [Global].Projekt.MaxPoint.Y, [Global].Projekt.MaxPoint.X, [Global].Projekt.MaxPoint.Y)
         ' The right edge is inset by X_RandBreite and shifted by half the border width. With
         ' MaxPoint.X 1000, fHalbeRandBreite 2 and X_RandBreite 10 it lies at x = 992. Its y range
         ' is shortened by fHalbeRandBreite at both ends.
-        gr.DrawLine(Global.Projekt.Options.opt_LeftBorderPen, Global.Projekt.MaxPoint.X + Global.Projekt.fHalbeRandBreite - Global.Projekt.X_RandBreite, Global.Projekt.fHalbeRandBreite, Global.Projekt.MaxPoint.X + Global.Projekt.fHalbeRandBreite - Global.Projekt.X_RandBreite, Global.Projekt.MaxPoint.Y - Global.Projekt.fHalbeRandBreite)
+        gr.DrawLine([Global].Projekt.Options.opt_LeftBorderPen, [Global].Projekt.MaxPoint.X + [Global].Projekt.fHalbeRandBreite - [Global].Projekt.X_RandBreite, [Global].Projekt.fHalbeRandBreite, [Global].Projekt.MaxPoint.X + [Global].Projekt.fHalbeRandBreite - [Global].Projekt.X_RandBreite, [Global].Projekt.MaxPoint.Y - [Global].Projekt.fHalbeRandBreite)
         ' Mirror of the right edge: the left edge lies at MinPoint.X - fHalbeRandBreite +
         ' X_RandBreite.
-        gr.DrawLine(Global.Projekt.Options.opt_LeftBorderPen, Global.Projekt.MinPoint.X - Global.Projekt.fHalbeRandBreite + Global.Projekt.X_RandBreite, Global.Projekt.fHalbeRandBreite, Global.Projekt.MinPoint.X - Global.Projekt.fHalbeRandBreite + Global.Projekt.X_RandBreite, Global.Projekt.MaxPoint.Y - Global.Projekt.fHalbeRandBreite)
+        gr.DrawLine([Global].Projekt.Options.opt_LeftBorderPen, [Global].Projekt.MinPoint.X - [Global].Projekt.fHalbeRandBreite + [Global].Projekt.X_RandBreite, [Global].Projekt.fHalbeRandBreite, [Global].Projekt.MinPoint.X - [Global].Projekt.fHalbeRandBreite + [Global].Projekt.X_RandBreite, [Global].Projekt.MaxPoint.Y - [Global].Projekt.fHalbeRandBreite)
 
     End Sub
 

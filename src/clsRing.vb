@@ -114,6 +114,10 @@ Public Class clsRing
 
         End Get
     End Property
+    Public Sub initialisieren(ByVal nMaxRange As Integer)
+        m_maxRange = nMaxRange
+    End Sub
+
     Dim m_MAXRingElement As Integer
     Dim m_MAXRingSchalen As Integer
 

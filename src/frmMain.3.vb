@@ -763,10 +763,10 @@ Partial Public Class FRMMain
             ' The replacement is the first terrain, or the second when the first is the one being
             ' deleted. Example: deleting Item(0) with Item(1) named "Clear" turns the affected
             ' hexes into Clear.
-            If ev Is Projekt.tTerrain.Item(0) Then
-                pItem2 = Projekt.tTerrain.Item(1)
+            If ev Is Projekt.tTerrain.index(0) Then
+                pItem2 = Projekt.tTerrain.index(1)
             Else
-                pItem2 = Projekt.tTerrain.Item(0)
+                pItem2 = Projekt.tTerrain.index(0)
             End If
 
             txt = "Delete Terrain: '" & ev.sName & "' "

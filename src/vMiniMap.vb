@@ -6,6 +6,27 @@ Public Class vMiniMap
         If m_Bild IsNot Nothing Then m_Bild.Dispose()
         update_Karte()
     End Sub
+    ''' <summary>
+    ''' Draws the whole map into m_Bild, fitted and centred the way Pic_MouseDown reads a click;
+    ''' with no map the bitmap is dropped and the box shows white.
+    ''' </summary>
+    Public Sub update_Karte()
+        If Projekt Is Nothing Or Pic.Width < 1 Or Pic.Height < 1 Then
+            m_Bild = Nothing
+            Pic.Invalidate()
+            Exit Sub
+        End If
+        Dim posX, posY As Single
+        Dim z As Single = ZoomDiesAuf(Projekt.MaxPoint.X, Projekt.MaxPoint.Y, Pic.Width, Pic.Height, posX, posY)
+        m_Bild = New Bitmap(Pic.Width, Pic.Height)
+        Dim g As Graphics = Graphics.FromImage(m_Bild)
+        g.Clear(Color.White)
+        g.TranslateTransform(posX, posY)
+        g.ScaleTransform(z, z)
+        Projekt.Draw(g)
+        g.Dispose()
+        Pic.Invalidate()
+    End Sub
     Private Sub Pic_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Pic.Paint
         If Projekt Is Nothing Then e.Graphics.FillRectangle(Brushes.White, Pic.ClientRectangle) : Exit Sub
 
