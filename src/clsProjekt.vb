@@ -5,7 +5,7 @@ Imports System.Drawing.Drawing2D
 ''' Stored whole with BinaryFormatter by SaveProjekt and LoadProjekt.
 ''' </summary>
 <Serializable()> _
-Public Class clsProjekt
+Partial Public Class clsProjekt
 
 #Region "Member"
     Public m_HexFeld(,) As clsHex
@@ -431,57 +431,6 @@ Public Class clsProjekt
         nTransparentValue = CInt(2.55 * TransLevels(nLevel) + 0.5)
         bTransparentOFF = (nLevel = 0)
         If vEineMap IsNot Nothing Then vEineMap.vRefresh()
-    End Sub
-#End Region
-
-#Region "Anlegen"
-    Public Sub TerrainAnlegen(ByRef hex As clsHex, ByVal bRight As Boolean)
-    End Sub
-
-    Public Function HexseiteAnlegen(ByRef hex As clsHex, ByVal Seite As HEX_Side, ByVal bRight As Boolean) As Boolean
-        Return False
-    End Function
-
-    Public Function StreetAnlegen(ByRef hex As clsHex, ByVal Seite As HEX_Side, ByVal bRight As Boolean) As Boolean
-        Return False
-    End Function
-
-    Public Function PictureOverlaysAnlegen(ByRef overlay As clsPictureOverlay, ByVal x As Single, ByVal y As Single, ByVal zoom As Single, ByVal winkel As Integer, ByVal bRight As Boolean) As clsPictureOverlay
-        Return Nothing
-    End Function
-
-    Public Function TextOverlaysAnlegen(ByRef overlay As clsTextOverlay, ByVal x As Single, ByVal y As Single, ByVal zoom As Single, ByVal winkel As Integer, ByVal bRight As Boolean) As clsTextOverlay
-        Return Nothing
-    End Function
-
-    Public Sub TextOverlaysAnpassen(ByRef text As vItem, ByRef layer As clsLayer)
-    End Sub
-
-    Public Function SelectedHexAnlegen(ByRef hex As clsHex, ByVal bRight As Boolean) As Boolean
-        Return False
-    End Function
-
-    Public Sub EditBitmapFromSelectedHex(ByVal bHexsides As Boolean, ByVal bRoads As Boolean, ByVal bSecondaryRoads As Boolean, ByVal bCenterdots As Boolean, ByVal bHexgrid As Boolean)
-    End Sub
-
-    Public Sub EditPictureFromOverlay(ByRef picture As vItem)
-    End Sub
-#End Region
-
-#Region "Karte"
-    Public Sub ClearTheMap()
-    End Sub
-
-    Public Sub ClearMap(ByVal Spalten As Integer, ByVal Zeilen As Integer)
-    End Sub
-
-    Public Sub KartenGrößeÄndern()
-    End Sub
-
-    Public Sub HexGrößeÄndern(ByVal veränderung As Single, ByVal shiftX As Single, ByVal shiftY As Single)
-    End Sub
-
-    Public Sub ShiftMap(ByVal Richtung As RichtungType)
     End Sub
 #End Region
 
