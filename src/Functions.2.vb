@@ -104,7 +104,9 @@ Partial Module Functions
         ' The folder of the assembly that holds this module.
         Dim strCurrentDirectory = System.Reflection.Assembly.GetExecutingAssembly().Location
         sPfad = System.IO.Path.GetDirectoryName(strCurrentDirectory)
-        sDrive = System.IO.Path.GetPathRoot(strCurrentDirectory)
+        ' Without the separator: "C:" on Windows; "" under Mono, where ChDrive("") does nothing
+        ' and ChDrive("/") throws.
+        sDrive = System.IO.Path.GetPathRoot(strCurrentDirectory).TrimEnd(System.IO.Path.DirectorySeparatorChar)
 
         sAppName = System.Reflection.Assembly.GetExecutingAssembly.FullName
 
