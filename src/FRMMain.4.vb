@@ -19,7 +19,7 @@ Partial Public Class FRMMain
         VMap1.Refresh()
     End Sub
 
-    Private Sub VListViewStreet2_vUpDown_Changed() Handles VListViewStreet.vUpDown_Changed
+    Private Sub VListViewStreet2_vUpDown_Changed() Handles VListViewStreet2.vUpDown_Changed
         VMap1.Refresh()
     End Sub
 

@@ -29,4 +29,12 @@ Public Class vBlatt
 
     End Sub
 
+    ''' <summary>
+    ''' Passes the click on with the item under the mouse, or Nothing where there is none.
+    ''' </summary>
+    Private Sub PicBox_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PicBox.MouseDown
+        If bOnLoad = True Then Exit Sub
+        RaiseEvent MouseDown(e, m_Item.SherlockItem(e.X, e.Y))
+    End Sub
+
 End Class

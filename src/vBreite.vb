@@ -66,6 +66,16 @@ Public Class vBreite
         End Set
     End Property
 
+    ''' <summary>
+    ''' Shows a value of the active item (vListView.SetConectedControls) without writing it back:
+    ''' bOnInit keeps ValueChanged quiet.
+    ''' </summary>
+    Public Sub ShowBreite(ByVal value As Single)
+        bOnInit = True
+        NumUpDown_Breite.Value = value
+        bOnInit = False
+    End Sub
+
     '
     'Change
     '
