@@ -62,7 +62,7 @@ Partial Class vListView
         '
         Me.CMDNew.Location = New System.Drawing.Point(0, 2)
         Me.CMDNew.Name = "CMDNew"
-        Me.CMDNew.Size = New System.Drawing.Size(58, 23)
+        Me.CMDNew.Size = New System.Drawing.Size(50, 23)
         Me.CMDNew.TabIndex = 0
         Me.CMDNew.Text = "New"
         Me.CMDNew.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageBeforeText
@@ -70,27 +70,27 @@ Partial Class vListView
         '
         'CMDDelete
         '
-        Me.CMDDelete.Location = New System.Drawing.Point(60, 2)
+        Me.CMDDelete.Location = New System.Drawing.Point(52, 2)
         Me.CMDDelete.Name = "CMDDelete"
-        Me.CMDDelete.Size = New System.Drawing.Size(58, 23)
+        Me.CMDDelete.Size = New System.Drawing.Size(50, 23)
         Me.CMDDelete.TabIndex = 1
         Me.CMDDelete.Text = "Delete"
         Me.CMDDelete.UseVisualStyleBackColor = True
         '
         'CMDUp
         '
-        Me.CMDUp.Location = New System.Drawing.Point(120, 2)
+        Me.CMDUp.Location = New System.Drawing.Point(104, 2)
         Me.CMDUp.Name = "CMDUp"
-        Me.CMDUp.Size = New System.Drawing.Size(50, 23)
+        Me.CMDUp.Size = New System.Drawing.Size(45, 23)
         Me.CMDUp.TabIndex = 2
         Me.CMDUp.Text = "Up"
         Me.CMDUp.UseVisualStyleBackColor = True
         '
         'CMDDown
         '
-        Me.CMDDown.Location = New System.Drawing.Point(172, 2)
+        Me.CMDDown.Location = New System.Drawing.Point(151, 2)
         Me.CMDDown.Name = "CMDDown"
-        Me.CMDDown.Size = New System.Drawing.Size(50, 23)
+        Me.CMDDown.Size = New System.Drawing.Size(45, 23)
         Me.CMDDown.TabIndex = 3
         Me.CMDDown.Text = "Down"
         Me.CMDDown.UseVisualStyleBackColor = True

@@ -67,10 +67,10 @@ Public Class vListView
     ''' </summary>
     Public Sub vRefresh()
         If m_Liste Is Nothing Then Exit Sub
-        Dim sz As Size = m_Liste.MeasureListe(VBlatt1.Panel1.ClientSize.Width - 4)
+        Dim sz As Size = m_Liste.MeasureListe(VBlatt1.Panel1.ClientSize.Width - 5)
         ' With a vertical scroll bar the rows get narrower, so they are measured once more.
         If sz.Height > VBlatt1.Panel1.ClientSize.Height Then
-            sz = m_Liste.MeasureListe(VBlatt1.Panel1.ClientSize.Width - 4 - SystemInformation.VerticalScrollBarWidth)
+            sz = m_Liste.MeasureListe(VBlatt1.Panel1.ClientSize.Width - 5 - SystemInformation.VerticalScrollBarWidth)
         End If
         VBlatt1.PicBox.Size = sz
 

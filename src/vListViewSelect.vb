@@ -16,9 +16,9 @@ Public Class vListViewSelect
 
     Private Sub Measure()
         If m_Liste Is Nothing Then Exit Sub
-        Dim sz As Size = m_Liste.MeasureListe(VBlatt1.Panel1.ClientSize.Width - 4)
+        Dim sz As Size = m_Liste.MeasureListe(VBlatt1.Panel1.ClientSize.Width - 5)
         If sz.Height > VBlatt1.Panel1.ClientSize.Height Then
-            sz = m_Liste.MeasureListe(VBlatt1.Panel1.ClientSize.Width - 4 - SystemInformation.VerticalScrollBarWidth)
+            sz = m_Liste.MeasureListe(VBlatt1.Panel1.ClientSize.Width - 5 - SystemInformation.VerticalScrollBarWidth)
         End If
         VBlatt1.PicBox.Size = sz
         VBlatt1.PicBox.Invalidate()
