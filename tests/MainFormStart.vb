@@ -1,0 +1,28 @@
+Imports System.Reflection
+
+' Every test here uses the one X display and the program's shared modules: run them one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' The main form as My.Application starts it, with no map open: the command line is empty, as
+''' Run sets it from Main's arguments, and the default instance My.Forms.FRMMain is shown, so
+''' FRMMain_Load runs. Dispose closes it without the save question.
+''' </summary>
+Public Class MainFormStart
+    Implements IDisposable
+
+    Public ReadOnly Form As FRMMain
+
+    Public Sub New()
+        GetType(ApplicationServices.ConsoleApplicationBase).GetProperty("InternalCommandLine", BindingFlags.NonPublic Or BindingFlags.Instance) _
+            .SetValue(Global.Editor.My.MyProject.Application, New ObjectModel.ReadOnlyCollection(Of String)(New String() {}), Nothing)
+        [Global].Projekt = Nothing
+        Form = Global.Editor.My.MyProject.Forms.FRMMain
+        Form.Show()
+        Application.DoEvents()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Form.Dispose()
+    End Sub
+End Class
