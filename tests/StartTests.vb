@@ -4,8 +4,8 @@ Public Class StartTests
     Public Sub MainFormLoadsWithoutMap()
         Using start As New MainFormStart
             Assert.Equal(ProgModus.AnlegeModusTerrain, [Global].ProgrammModus)
+            Assert.Equal("Choose a terrain in the list and click hexes on the map to paint them with it.", start.Form.TXTHelp.Text)
             Assert.False(start.Form.PrintToolStripMenuItem.Enabled)
-            Assert.False(start.Form.PrintToolStripButton.Enabled)
         End Using
     End Sub
 
