@@ -196,9 +196,9 @@ Module Functions
     End Function
 
     ''' <summary>
-    ''' Upper bound 16 gives 17 entries.
+    ''' The colour dialog takes 16 custom colours, upper bound 15 (Mono rejects more).
     ''' </summary>
-    Private m_Colors(16) As Integer
+    Private m_Colors(15) As Integer
 
     ''' <summary>
     ''' Free slots are marked white, and zero entries, which include black, are reset to white
