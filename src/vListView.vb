@@ -74,6 +74,8 @@ Public Class vListView
         End If
         VBlatt1.PicBox.Size = sz
 
+        ' Lists that name their items themselves show the name without taking typing.
+        TXTName.ReadOnly = bEigenesNamensHandling
         Dim sName As String = ""
         If Not m_Liste.ActivItem Is Nothing Then sName = m_Liste.ActivItem.sName
         If TXTName.Text <> sName Then
