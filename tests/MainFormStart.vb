@@ -22,6 +22,18 @@ Public Class MainFormStart
         Application.DoEvents()
     End Sub
 
+    ''' <summary>
+    ''' File > New with the dialog answered: a map of that many columns and rows.
+    ''' </summary>
+    Public Sub NeueKarte(ByVal nSpalten As Integer, ByVal nZeilen As Integer)
+        Antworte(Of FRMneu)(Sub(f)
+                                f.NUD_Spalten.Value = nSpalten
+                                f.NUD_Zeilen.Value = nZeilen
+                                f.CMDNewMap.PerformClick()
+                            End Sub)
+        Form.NewToolStripMenuItem.PerformClick()
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Form.Dispose()
     End Sub

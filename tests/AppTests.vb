@@ -1,0 +1,104 @@
+''' <summary>
+''' The menus around the map: view options, zoom and transparency, Edit Hexgrid, help, the trial
+''' notices and the save question on closing.
+''' </summary>
+Public Class AppTests
+
+    <Fact>
+    Public Sub ViewOptionsAreSavedWithTheMap()
+        Using start As New MainFormStart
+            start.NeueKarte(5, 5)
+            [Global].Projekt.bDidSave()
+            start.Form.HexnumbersToolStripMenuItem.PerformClick()
+            start.Form.BorderToolStripMenuItem.PerformClick()
+            Assert.False([Global].Projekt.Options.opt_bShowHexNumbers)
+            Assert.False([Global].Projekt.Options.opt_bMitRand)
+            Assert.True([Global].Projekt.bDoIHaveToSave)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ZoomAndTransparency()
+        Using start As New MainFormStart
+            start.NeueKarte(5, 5)
+            Dim nBreite As Integer = start.Form.VMap1.Bild1.Width
+            start.Form.TrackBarZoom.Value = 170
+            Assert.Equal(nBreite / 2, start.Form.VMap1.Bild1.Width, 0)
+            start.Form.CMDTrans3.Checked = True
+            Assert.Equal(3, [Global].Projekt.nTransparentLevel)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The style is applied while the dialog is open; Cancel brings back the old names.
+    ''' </summary>
+    <Fact>
+    Public Sub EditHexgridCancelRestores()
+        Using start As New MainFormStart
+            start.NeueKarte(5, 5)
+            Dim sVorher As String = [Global].Projekt(1, 2).sName
+            Dim sImDialog As String = ""
+            Antworte(Of FRMEditHexgrid)(Sub(f)
+                                            f.RBNummernMitPunkt.Checked = True
+                                            sImDialog = [Global].Projekt(1, 2).sName
+                                            f.CMDCancel.PerformClick()
+                                        End Sub)
+            start.Form.EditHexgridToolStripMenuItem.PerformClick()
+            Assert.Equal("B3", sVorher)
+            Assert.Equal("02.03", sImDialog)
+            Assert.Equal(sVorher, [Global].Projekt(1, 2).sName)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub HelpPanelAndAboutBox()
+        Using start As New MainFormStart
+            Dim bZu As Boolean = start.Form.SplitContainer1.Panel2Collapsed
+            start.Form.ShowHelpToolStripMenuItem.PerformClick()
+            Assert.NotEqual(bZu, start.Form.SplitContainer1.Panel2Collapsed)
+            Dim bAbout As Boolean
+            Antworte(Of FRMAboutBox)(Sub(f)
+                                         bAbout = True
+                                         f.Close()
+                                     End Sub)
+            start.Form.AboutHexDraw10ToolStripMenuItem.PerformClick()
+            Assert.True(bAbout)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TrialShowsNoticeAndStopsAt20()
+        Using start As New MainFormStart
+            Dim nMax As Decimal
+            Antworte(Of FRMneu)(Sub(f)
+                                    nMax = Math.Max(f.NUD_Spalten.Maximum, f.NUD_Zeilen.Maximum)
+                                    f.CMDCancel.PerformClick()
+                                End Sub)
+            start.Form.NewToolStripMenuItem.PerformClick()
+            Assert.Equal(20D, nMax)
+            start.NeueKarte(5, 5)
+            Dim sTitel As New Text.StringBuilder
+            AntworteMeldung("OK", sTitel)
+            start.Form.PrintToolStripMenuItem.PerformClick()
+            Assert.Equal("Trial Version", sTitel.ToString)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Closing a changed map asks; Cancel keeps the window, No closes without saving.
+    ''' </summary>
+    <Fact>
+    Public Sub ClosingAsksToSave()
+        Using start As New MainFormStart
+            start.NeueKarte(5, 5)
+            AntworteMeldung("Cancel")
+            start.Form.Close()
+            Assert.False(start.Form.IsDisposed)
+            Assert.True(start.Form.Visible)
+            AntworteMeldung("No")
+            start.Form.Close()
+            Assert.False(start.Form.Visible)
+        End Using
+    End Sub
+
+End Class
