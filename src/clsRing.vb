@@ -114,9 +114,85 @@ Public Class clsRing
 
         End Get
     End Property
+    ''' <summary>
+    ''' Builds the ring: the centre node (shell 0) and shells 1 to nMaxRange around it, shell by
+    ''' shell, each node linked to its six neighbours (Nothing past the last shell). A ring of
+    ''' range 2 holds 1 + 6 + 12 = 19 nodes.
+    ''' </summary>
     Public Sub initialisieren(ByVal nMaxRange As Integer)
         m_maxRange = nMaxRange
+        m_Ring.Clear()
+
+        ' Axial steps of N, NO, SO, S, SW and NW, e.g. NO = N + SO.
+        Dim dq() As Integer = {0, 1, 1, 0, -1, -1}
+        Dim dr() As Integer = {-1, -1, 0, 1, 1, 0}
+        Dim tFeld As New Dictionary(Of Drawing.Point, clsRingNode)
+        Dim nD As clsRingNode
+        Dim p As Drawing.Point
+        Dim nSchale As Integer, nSeite As Integer, i As Integer
+
+        nD = New clsRingNode
+        tFeld.Add(p, nD)
+        m_Ring.Add(nD)
+        ' Each shell starts nSchale steps to the N and goes round along SO, S, SW, NW, N and NO.
+        For nSchale = 1 To nMaxRange
+            p = New Drawing.Point(dq(0) * nSchale, dr(0) * nSchale)
+            For nSeite = 0 To 5
+                For i = 1 To nSchale
+                    nD = New clsRingNode
+                    nD.nSchale = nSchale
+                    tFeld.Add(p, nD)
+                    m_Ring.Add(nD)
+                    p.X += dq((nSeite + 2) Mod 6)
+                    p.Y += dr((nSeite + 2) Mod 6)
+                Next i
+            Next nSeite
+        Next nSchale
+
+        For Each kv As KeyValuePair(Of Drawing.Point, clsRingNode) In tFeld
+            nD = kv.Value
+            tFeld.TryGetValue(New Drawing.Point(kv.Key.X + dq(0), kv.Key.Y + dr(0)), nD.Nnode)
+            tFeld.TryGetValue(New Drawing.Point(kv.Key.X + dq(1), kv.Key.Y + dr(1)), nD.NOnode)
+            tFeld.TryGetValue(New Drawing.Point(kv.Key.X + dq(2), kv.Key.Y + dr(2)), nD.SOnode)
+            tFeld.TryGetValue(New Drawing.Point(kv.Key.X + dq(3), kv.Key.Y + dr(3)), nD.Snode)
+            tFeld.TryGetValue(New Drawing.Point(kv.Key.X + dq(4), kv.Key.Y + dr(4)), nD.SWnode)
+            tFeld.TryGetValue(New Drawing.Point(kv.Key.X + dq(5), kv.Key.Y + dr(5)), nD.NWnode)
+        Next
     End Sub
+
+    ''' <summary>
+    ''' Anchors the centre node to h and every node up to Range to the hex reached by walking the
+    ''' clsHex neighbours from an inner node; nodes off the map or past Range get Projekt.nullHex.
+    ''' </summary>
+    Public Sub Anchor(ByRef h As clsHex)
+        Dim nD As clsRingNode
+        Dim hx As clsHex
+
+        For Each nD In m_Ring
+            hx = Projekt.nullHex
+            If nD.nSchale = 0 Then
+                hx = h
+            ElseIf nD.nSchale <= m_Range Then
+                ' The node lies opposite the way to its inner neighbour, e.g. N of its Snode.
+                If bInnen(nD, nD.Snode) Then hx = nD.Snode.Hex.m_Np
+                If hx Is Projekt.nullHex And bInnen(nD, nD.SWnode) Then hx = nD.SWnode.Hex.m_NOp
+                If hx Is Projekt.nullHex And bInnen(nD, nD.NWnode) Then hx = nD.NWnode.Hex.m_SOp
+                If hx Is Projekt.nullHex And bInnen(nD, nD.Nnode) Then hx = nD.Nnode.Hex.m_Sp
+                If hx Is Projekt.nullHex And bInnen(nD, nD.NOnode) Then hx = nD.NOnode.Hex.m_SWp
+                If hx Is Projekt.nullHex And bInnen(nD, nD.SOnode) Then hx = nD.SOnode.Hex.m_NWp
+            End If
+            nD.Anchor(hx)
+        Next nD
+    End Sub
+
+    ''' <summary>
+    ''' True when n is a neighbour of nD one shell further in and stands on a hex of the map.
+    ''' m_Ring goes shell by shell, so n is already anchored.
+    ''' </summary>
+    Private Function bInnen(ByRef nD As clsRingNode, ByRef n As clsRingNode) As Boolean
+        If n Is Nothing Then Return False
+        Return n.nSchale < nD.nSchale And n.Hex IsNot Projekt.nullHex
+    End Function
 
     Dim m_MAXRingElement As Integer
     Dim m_MAXRingSchalen As Integer
