@@ -29,15 +29,12 @@ Partial Public Class clsProjekt
     ''' </summary>
     Private Function EigentümerHex(ByRef hex As clsHex, ByVal Seite As HEX_Side, ByRef EigeneSeite As HEX_Side, ByRef lt As eLineType) As clsHex
         Select Case Seite
-            Case HEX_Side.Side_SW, HEX_Side.Side_NO : EigeneSeite = HEX_Side.Side_SW : lt = eLineType.links
-            Case HEX_Side.Side_S, HEX_Side.Side_N : EigeneSeite = HEX_Side.Side_S : lt = eLineType.mitte
-            Case HEX_Side.Side_SO, HEX_Side.Side_NW : EigeneSeite = HEX_Side.Side_SO : lt = eLineType.rechts
-        End Select
-        Select Case Seite
-            Case HEX_Side.Side_SW, HEX_Side.Side_S, HEX_Side.Side_SO : Return hex
-            Case HEX_Side.Side_N : Return hex.m_Np
-            Case HEX_Side.Side_NO : Return hex.m_NOp
-            Case HEX_Side.Side_NW : Return hex.m_NWp
+            Case HEX_Side.Side_SW : EigeneSeite = HEX_Side.Side_SW : lt = eLineType.links : Return hex
+            Case HEX_Side.Side_S : EigeneSeite = HEX_Side.Side_S : lt = eLineType.mitte : Return hex
+            Case HEX_Side.Side_SO : EigeneSeite = HEX_Side.Side_SO : lt = eLineType.rechts : Return hex
+            Case HEX_Side.Side_NO : EigeneSeite = HEX_Side.Side_SW : lt = eLineType.links : Return hex.m_NOp
+            Case HEX_Side.Side_N : EigeneSeite = HEX_Side.Side_S : lt = eLineType.mitte : Return hex.m_Np
+            Case HEX_Side.Side_NW : EigeneSeite = HEX_Side.Side_SO : lt = eLineType.rechts : Return hex.m_NWp
         End Select
         Return nullHex
     End Function
