@@ -659,7 +659,8 @@ Module Functions
         ' Create a new bitmaps.
         Dim bmp As New Bitmap(Image.Width, Image.Height, Imaging.PixelFormat.Format32bppArgb)
         ' Create a graphics object based on the new bitmaps.
-        bmp.SetResolution(Image.HorizontalResolution, Image.VerticalResolution)
+        ' Under Mono new and copied bitmaps have resolution 0, which SetResolution refuses.
+        If Image.HorizontalResolution > 0 Then bmp.SetResolution(Image.HorizontalResolution, Image.VerticalResolution)
 
         Dim g As Graphics = Graphics.FromImage(bmp)
         ' Draw the image on the bitmaps, applying imgAttrs.
