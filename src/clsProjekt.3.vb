@@ -120,7 +120,8 @@ Partial Public Class clsProjekt
     ''' Renders the selected hexes as FRMTerrainSelect's preview shows them (terrain of
     ''' tEditWithTerrainList or white, the ticked features, opt_PictureChangeColor behind,
     ''' opt_BildVergrößerungsFaktor times larger). The change colour becomes transparent; the
-    ''' picture joins the current picture list as its active item and is placed over the hexes.
+    ''' picture joins the current picture list as its active item, is placed over the hexes and
+    ''' goes to the image editor.
     ''' </summary>
     Public Sub EditBitmapFromSelectedHex(ByVal bHexsides As Boolean, ByVal bRoads As Boolean, ByVal bSecondaryRoads As Boolean, ByVal bCenterdots As Boolean, ByVal bHexgrid As Boolean)
         ' The dialog empties the selection when the picture would be too large.
@@ -188,6 +189,8 @@ Partial Public Class clsProjekt
         ov.Top = t
         layer.AddItem(ov)
         bHaveToSave()
+        ' The dialog's OK reads "open in external Imageeditor".
+        EditPictureFromOverlay(pic.g)
     End Sub
 #End Region
 

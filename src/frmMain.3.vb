@@ -481,7 +481,7 @@ Partial Public Class FRMMain
         If bOnLoad Then Exit Sub
 
         Projekt.LayerBackgroundPictureOverlays.ParentOrderChanged()
-        VMap1.Refresh()
+        VMap1.vRefresh()
     End Sub
 
     Private Sub VListViewBackGround_vActivDelete(ByRef ev As vItem, ByRef bOkDelete As Boolean) Handles VListViewBackGround.vActivDelete
@@ -595,7 +595,7 @@ Partial Public Class FRMMain
         If bOnLoad Then Exit Sub
 
         Projekt.LayerPictureOverlays.ParentOrderChanged()
-        VMap1.Refresh()
+        VMap1.vRefresh()
 
     End Sub
 
@@ -634,7 +634,7 @@ Partial Public Class FRMMain
         If bOnLoad Then Exit Sub
 
         Projekt.LayerPictureUnderlays.ParentOrderChanged()
-        VMap1.Refresh()
+        VMap1.vRefresh()
 
     End Sub
 
@@ -671,7 +671,7 @@ Partial Public Class FRMMain
         If bOnLoad Then Exit Sub
 
         Projekt.LayerPictureTopLayers.ParentOrderChanged()
-        VMap1.Refresh()
+        VMap1.vRefresh()
 
     End Sub
 
