@@ -16,11 +16,11 @@ Partial Public Class FRMMain
     End Sub
 
     Private Sub VListViewStreet_vUpDown_Changed() Handles VListViewStreet.vUpDown_Changed
-        VMap1.Refresh()
+        VMap1.vRefresh()
     End Sub
 
     Private Sub VListViewStreet2_vUpDown_Changed() Handles VListViewStreet2.vUpDown_Changed
-        VMap1.Refresh()
+        VMap1.vRefresh()
     End Sub
 
     ''' <summary>
@@ -129,7 +129,7 @@ Partial Public Class FRMMain
 
 #Region "Hexside"
     Private Sub VListViewHexside_vUpDown_Changed() Handles VListViewHexside.vUpDown_Changed
-        VMap1.Refresh()
+        VMap1.vRefresh()
     End Sub
 
     ''' <summary>

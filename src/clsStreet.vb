@@ -257,9 +257,6 @@ Public Class clsStreet
             ReDim m_TextureBrush2(4)
             ReDim m_Brush2(4)
 
-            m_bTexturebrush2 = False
-            m_bTexturebrush = False
-
             If m_bTexturebrush = True Then
                 m_TextureIconBrush = New TextureBrush(m_TextureImage)
 

@@ -72,4 +72,37 @@ Public Class MapTests
         File.Delete(sFile)
     End Sub
 
+    ''' <summary>
+    ''' A road with a texture comes back with its texture, not in its colour.
+    ''' </summary>
+    <Fact>
+    Public Sub TexturedRoadOpensTextured()
+        Dim sFile As String = Path.Combine(Path.GetTempPath(), "MapTestsRoad.hm")
+        Dim sBild As String = Path.Combine(Path.GetTempPath(), "MapTestsRoad.png")
+        Using bmp As New Bitmap(8, 8)
+            Graphics.FromImage(bmp).Clear(Color.Red)
+            bmp.Save(sBild, Imaging.ImageFormat.Png)
+        End Using
+        Using start As New MainFormStart
+            [Global].Projekt = New clsProjekt(2, 2, 20, 10, Color.Green)
+            [Global].Projekt.Options.SetDefaultOptions()
+            Dim road As New clsStreet
+            road.vColor = Color.Blue
+            road.vBitmapFileName = sBild
+            [Global].Projekt.tStreets.Add(road.g)
+            [Global].Projekt.sFilename = sFile
+            SaveProjekt()
+            Assert.True(LoadProjekt(sFile))
+
+            Dim geladen As vItem = [Global].Projekt.tStreets.index(0)
+            geladen.Size = New SizeF(100, 20)
+            Using bmp As New Bitmap(100, 20)
+                geladen.DrawItem(Graphics.FromImage(bmp))
+                Assert.Equal(Color.Red.ToArgb, bmp.GetPixel(8, 10).ToArgb)
+            End Using
+        End Using
+        File.Delete(sFile)
+        File.Delete(sBild)
+    End Sub
+
 End Class
