@@ -6,13 +6,6 @@ Imports System.Reflection
 ''' </summary>
 Public Class ListViewTests
 
-    Private Shared Sub NewMap(ByVal frm As FRMMain)
-        [Global].Projekt = New clsProjekt(9, 9, 20, 20, Color.White)
-        [Global].Projekt.Options.SetDefaultOptions()
-        GetType(FRMMain).GetMethod("Init", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, Nothing)
-        Application.DoEvents()
-    End Sub
-
     ''' <summary>
     ''' A left click on the list surface in the middle of the entry's row.
     ''' </summary>
@@ -24,7 +17,7 @@ Public Class ListViewTests
     <Fact>
     Public Sub HexsideListNewUpAndClickShowsWidthWithoutWritingIt()
         Using start As New MainFormStart
-            NewMap(start.Form)
+            start.NeueKarte(10, 10)
             start.Form.ToolTab.SelectedTab = start.Form.TabPage2
             Dim lv As vListView = start.Form.VListViewHexside
 
@@ -55,7 +48,7 @@ Public Class ListViewTests
     <Fact>
     Public Sub TerrainDeleteOnlyWhenTheHandlerAgrees()
         Using start As New MainFormStart
-            NewMap(start.Form)
+            start.NeueKarte(10, 10)
             Dim lv As vListView = start.Form.VListViewTerrain
             ' The handler keeps the last terrain.
             lv.CMDDelete.PerformClick()
@@ -70,7 +63,7 @@ Public Class ListViewTests
     <Fact>
     Public Sub TerrainChoiceClickChangesThePreviewTerrain()
         Using start As New MainFormStart
-            NewMap(start.Form)
+            start.NeueKarte(10, 10)
             start.Form.VListViewTerrain.CMDNew.PerformClick()
             Dim forest As vItem = Projekt.tTerrain.ActivItem
             tSelectedHex.Add(Projekt.m_HexFeld(2, 2))

@@ -34,6 +34,15 @@ Public Class MainFormStart
         Form.NewToolStripMenuItem.PerformClick()
     End Sub
 
+    ''' <summary>
+    ''' A press and release of the mouse button at p on the map picture, as vMap gets them.
+    ''' </summary>
+    Public Sub Klick(ByVal p As PointF, Optional ByVal button As MouseButtons = MouseButtons.Left)
+        Dim e As New MouseEventArgs(button, 1, CInt(p.X), CInt(p.Y), 0)
+        GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Form.VMap1.Bild1, New Object() {e})
+        GetType(Control).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Form.VMap1.Bild1, New Object() {e})
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Form.Dispose()
     End Sub

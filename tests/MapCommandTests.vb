@@ -4,25 +4,8 @@
 ''' </summary>
 Public Class MapCommandTests
 
-    ''' <summary>
-    ''' The dialog blocks the caller, so the action runs from a timer once the form is open.
-    ''' </summary>
-    Private Shared Sub ImDialog(Of T As Form)(ByVal action As Action(Of T))
-        Dim tm As New Timer With {.Interval = 50}
-        AddHandler tm.Tick, Sub()
-                                For Each f As Form In Application.OpenForms
-                                    If TypeOf f Is T Then
-                                        tm.Stop()
-                                        action(DirectCast(f, T))
-                                        Exit For
-                                    End If
-                                Next
-                            End Sub
-        tm.Start()
-    End Sub
-
     Private Shared Sub MapDialog(ByVal item As ToolStripMenuItem, ByVal nSpalten As Integer, ByVal nZeilen As Integer, ByVal mm As Integer, Optional ByVal sLibrary As String = "None")
-        ImDialog(Of FRMneu)(Sub(f)
+        Antworte(Of FRMneu)(Sub(f)
                                 f.NUD_Spalten.Value = nSpalten
                                 f.NUD_Zeilen.Value = nZeilen
                                 f.NUDHexInMillimeter.Value = mm
@@ -127,7 +110,7 @@ Public Class MapCommandTests
             P(9, 5).fid_Terrain = wald
             Dim y As Single = Erstes(P.LayertTextOverlays.tDrawItems).PositionY
             P.bDidSave()
-            ImDialog(Of FRMShift)(Sub(f)
+            Antworte(Of FRMShift)(Sub(f)
                                       f.CMD_NO.PerformClick()
                                       f.OK_Button.PerformClick()
                                   End Sub)

@@ -1,25 +1,8 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' Pictures, texts and the hex selection on the map: a new 10 x 10 map made as File > New makes
 ''' it, the tab chosen on the main form, clicks given to the map picture as a mouse press.
 ''' </summary>
 Public Class OverlayTests
-
-    Private Shared Function NewMap() As MainFormStart
-        Dim start As New MainFormStart
-        [Global].Projekt = New clsProjekt(9, 9, 22.73F, 20, Color.White)
-        [Global].Projekt.Options.SetDefaultOptions()
-        GetType(FRMMain).GetMethod("Init", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(start.Form, Nothing)
-        Return start
-    End Function
-
-    Private Shared Sub Click(ByVal start As MainFormStart, ByVal p As PointF, Optional ByVal button As MouseButtons = MouseButtons.Left)
-        GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance) _
-            .Invoke(start.Form.VMap1.Bild1, New Object() {New MouseEventArgs(button, 1, CInt(p.X), CInt(p.Y), 0)})
-        GetType(Control).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance) _
-            .Invoke(start.Form.VMap1.Bild1, New Object() {New MouseEventArgs(button, 1, CInt(p.X), CInt(p.Y), 0)})
-    End Sub
 
     ''' <summary>
     ''' A 40 x 20 picture, red with a black (see-through) left half, active in the overlay list.
@@ -38,11 +21,12 @@ Public Class OverlayTests
 
     <Fact>
     Public Sub LeftClickPlacesActivePictureCentredOnIt()
-        Using start As MainFormStart = NewMap()
+        Using start As New MainFormStart
+            start.NeueKarte(10, 10)
             start.Form.ToolTab.SelectedIndex = 3
             AddPicture()
             [Global].Projekt.bDidSave()
-            Click(start, New PointF(200, 150))
+            start.Klick(New PointF(200, 150))
             Dim ov As clsPictureOverlay = [Global].Projekt.LayerPictureOverlays.tDrawItems(0)
             Assert.Equal(New RectangleF(195, 147.5, 10, 5), New RectangleF(ov.Left, ov.Top, ov.Width, ov.Height))
             Assert.True([Global].Projekt.bDoIHaveToSave())
@@ -51,11 +35,12 @@ Public Class OverlayTests
 
     <Fact>
     Public Sub RandomRotationTurnsPlacedPicture()
-        Using start As MainFormStart = NewMap()
+        Using start As New MainFormStart
+            start.NeueKarte(10, 10)
             start.Form.ToolTab.SelectedIndex = 3
             start.Form.CHKRandomRotation.Checked = True
             AddPicture()
-            Click(start, New PointF(200, 150))
+            start.Klick(New PointF(200, 150))
             Dim ov As clsPictureOverlay = [Global].Projekt.LayerPictureOverlays.tDrawItems(0)
             Assert.NotEqual(0, ov.vWinkel)
             start.Form.CHKRandomRotation.Checked = False
@@ -64,33 +49,36 @@ Public Class OverlayTests
 
     <Fact>
     Public Sub RightClickRemovesPictureUnderPointer()
-        Using start As MainFormStart = NewMap()
+        Using start As New MainFormStart
+            start.NeueKarte(10, 10)
             start.Form.ToolTab.SelectedIndex = 3
             AddPicture()
-            Click(start, New PointF(200, 150))
-            Click(start, New PointF(203, 150), MouseButtons.Right)
+            start.Klick(New PointF(200, 150))
+            start.Klick(New PointF(203, 150), MouseButtons.Right)
             Assert.Equal(0, [Global].Projekt.LayerPictureOverlays.tDrawItems.Count)
         End Using
     End Sub
 
     <Fact>
     Public Sub NoActivePicturePlacesNothing()
-        Using start As MainFormStart = NewMap()
+        Using start As New MainFormStart
+            start.NeueKarte(10, 10)
             start.Form.ToolTab.SelectedIndex = 3
-            Click(start, New PointF(200, 150))
+            start.Klick(New PointF(200, 150))
             Assert.Equal(0, [Global].Projekt.LayerPictureOverlays.tDrawItems.Count)
         End Using
     End Sub
 
     <Fact>
     Public Sub TopTextGoesToTopLayerAndFollowsItsFont()
-        Using start As MainFormStart = NewMap()
+        Using start As New MainFormStart
+            start.NeueKarte(10, 10)
             start.Form.ToolTab.SelectedIndex = 4
             start.Form.TabText.SelectedIndex = 1
             Dim txt As New clsText
             txt.sName = "Mirkwood"
             [Global].Projekt.tTopText.Add(txt)
-            Click(start, New PointF(200, 150))
+            start.Klick(New PointF(200, 150))
             Assert.Equal(0, [Global].Projekt.LayertTextOverlays.tDrawItems.Count)
             Dim ov As clsTextOverlay = [Global].Projekt.LayertTopTextOverlays.tDrawItems(0)
             Dim gr As Graphics = start.Form.VMap1.Bild1.CreateGraphics()
@@ -114,13 +102,14 @@ Public Class OverlayTests
 
     <Fact>
     Public Sub SelectHexLeftAddsRightTakesOut()
-        Using start As MainFormStart = NewMap()
+        Using start As New MainFormStart
+            start.NeueKarte(10, 10)
             SelectHexMode(start)
             Dim hex As clsHex = [Global].Projekt(2, 3)
-            Click(start, hex.Mitte)
-            Click(start, hex.Mitte)
+            start.Klick(hex.Mitte)
+            start.Klick(hex.Mitte)
             Assert.Equal(New clsHex() {hex}, [Global].tSelectedHex.ToArray())
-            Click(start, hex.Mitte, MouseButtons.Right)
+            start.Klick(hex.Mitte, MouseButtons.Right)
             Assert.Empty([Global].tSelectedHex)
         End Using
     End Sub
@@ -136,11 +125,12 @@ Public Class OverlayTests
     <Fact>
     Public Sub PictureOfSelectedHexesLiesOverThem()
         EditorOnPath()
-        Using start As MainFormStart = NewMap()
+        Using start As New MainFormStart
+            start.NeueKarte(10, 10)
             SelectHexMode(start)
             Dim hexes As clsHex() = {[Global].Projekt(2, 2), [Global].Projekt(3, 2), [Global].Projekt(2, 3), [Global].Projekt(3, 3)}
             For Each hex As clsHex In hexes
-                Click(start, hex.Mitte)
+                start.Klick(hex.Mitte)
             Next
             ' The terrain choice as "Edit selected Hex" offers it, with a blue terrain chosen.
             Dim blau As New clsTerrain
@@ -173,7 +163,8 @@ Public Class OverlayTests
     <Fact>
     Public Sub EditBitmapTakesTheEditorsFileBack()
         EditorOnPath()
-        Using start As MainFormStart = NewMap()
+        Using start As New MainFormStart
+            start.NeueKarte(10, 10)
             start.Form.ToolTab.SelectedIndex = 3
             Dim pic As clsPicture = AddPicture()
             Dim vorher As Image = pic.Bild

@@ -1,27 +1,8 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' Painting terrain, hexsides and roads: clicks on the map's Bild1 as vMap gets them, on a map made
 ''' as File > New makes it, and the rules of clsProjekt's editing members.
 ''' </summary>
 Public Class PaintTests
-
-    ''' <summary>
-    ''' The main form with a new 10 x 10 map: the project as NewToolStripMenuItem_Click builds it
-    ''' (without its dialog), then the form's Init.
-    ''' </summary>
-    Private Shared Function NeueKarte() As MainFormStart
-        Dim start As New MainFormStart
-        [Global].Projekt = New clsProjekt(9, 9, 22.73F, 20, Color.White)
-        [Global].Projekt.Options.SetDefaultOptions()
-        GetType(FRMMain).GetMethod("Init", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(start.Form, Nothing)
-        Return start
-    End Function
-
-    Private Shared Sub Klick(ByVal start As MainFormStart, ByVal p As PointF, ByVal button As MouseButtons)
-        GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance) _
-            .Invoke(start.Form.VMap1.Bild1, New Object() {New MouseEventArgs(button, 1, CInt(p.X), CInt(p.Y), 0)})
-    End Sub
 
     ''' <summary>
     ''' A point in the triangle of the side between corners a and b, three quarters out from the middle.
@@ -41,23 +22,24 @@ Public Class PaintTests
 
     <Fact>
     Public Sub TerrainClickPaintsTheHexOrTheRadiusAndRightClickGivesTheGroundBack()
-        Using start As MainFormStart = NeueKarte()
+        Using start As New MainFormStart
+            start.NeueKarte(10, 10)
             Dim P As clsProjekt = [Global].Projekt
             start.Form.VListViewTerrain.CMDNew.PerformClick()
             Dim wald As clsTerrain = CType(P.tTerrain.ActivItem, clsTerrain)
             P.bDidSave()
 
             [Global].nTerrainRange = 0
-            Klick(start, P(1, 1).Mitte, MouseButtons.Left)
+            start.Klick(P(1, 1).Mitte, MouseButtons.Left)
             Assert.Equal(1, Anzahl(wald))
             Assert.True(P.bDoIHaveToSave())
 
             [Global].nTerrainRange = 2
-            Klick(start, P(5, 5).Mitte, MouseButtons.Left)
+            start.Klick(P(5, 5).Mitte, MouseButtons.Left)
             Assert.Equal(1 + 19, Anzahl(wald))
             Assert.Equal(2, wald.PathList.Count)
 
-            Klick(start, P(5, 5).Mitte, MouseButtons.Right)
+            start.Klick(P(5, 5).Mitte, MouseButtons.Right)
             Assert.Equal(1, Anzahl(wald))
             Assert.Same(P.tTerrain.index(0), P(5, 5).fid_Terrain)
         End Using
@@ -65,7 +47,8 @@ Public Class PaintTests
 
     <Fact>
     Public Sub HexsideClicksDrawAJoinedWallOnBothHexesAndRightClickRemovesIt()
-        Using start As MainFormStart = NeueKarte()
+        Using start As New MainFormStart
+            start.NeueKarte(10, 10)
             Dim P As clsProjekt = [Global].Projekt
             [Global].bRandomHexsideFactor = False : [Global].bShiftHexside = False
             start.Form.ToolTab.SelectedIndex = 1
@@ -73,15 +56,15 @@ Public Class PaintTests
             Dim wall As clsHexsideTerrain = CType(P.tHexSides.ActivItem, clsHexsideTerrain)
             Dim h As clsHex = P(4, 4)
 
-            Klick(start, Seite(h, 5, 4), MouseButtons.Left)
-            Klick(start, Seite(h, 4, 3), MouseButtons.Left)
-            Klick(start, Seite(h.m_SOp, 5, 0), MouseButtons.Left)
+            start.Klick(Seite(h, 5, 4), MouseButtons.Left)
+            start.Klick(Seite(h, 4, 3), MouseButtons.Left)
+            start.Klick(Seite(h.m_SOp, 5, 0), MouseButtons.Left)
             Assert.Same(wall, h.S_HexSide) : Assert.Same(wall, h.m_Sp.N_HexSide)
             Assert.Same(wall, h.SO_HexSide) : Assert.Same(wall, h.m_SOp.NW_HexSide)
             Assert.Equal(h.HexsideLines(eLineType.links).pLastPoint, h.HexsideLines(eLineType.mitte).pFirstPoint)
             Assert.Equal(h.HexsideLines(eLineType.mitte).pLastPoint, h.HexsideLines(eLineType.rechts).pFirstPoint)
 
-            Klick(start, Seite(h, 4, 3), MouseButtons.Right)
+            start.Klick(Seite(h, 4, 3), MouseButtons.Right)
             Assert.Same(P.nullHexside, h.S_HexSide) : Assert.Same(P.nullHexside, h.m_Sp.N_HexSide)
             Assert.Same(wall, h.SW_HexSide)
         End Using
@@ -89,7 +72,8 @@ Public Class PaintTests
 
     <Fact>
     Public Sub RoadClicksMeetAtTheCrossingAndTheSecondaryRoadHasItsOwnLayer()
-        Using start As MainFormStart = NeueKarte()
+        Using start As New MainFormStart
+            start.NeueKarte(10, 10)
             Dim P As clsProjekt = [Global].Projekt
             [Global].bRandomStreetFactor = False
             start.Form.ToolTab.SelectedIndex = 2
@@ -98,19 +82,19 @@ Public Class PaintTests
             Dim road As clsStreet = CType(P.tStreets.ActivItem, clsStreet)
             Dim b As clsHex = P(4, 4)
 
-            Klick(start, Seite(b, 0, 1), MouseButtons.Left)
-            Klick(start, Seite(b, 4, 3), MouseButtons.Left)
+            start.Klick(Seite(b, 0, 1), MouseButtons.Left)
+            start.Klick(Seite(b, 4, 3), MouseButtons.Left)
             Assert.True(b.brauchtKreutzung(road, P.nullStreet))
             Assert.Equal(b.m_Np.StreetLines(eLineType.mitte).pLastPoint, b.StreetLines(eLineType.mitte).pFirstPoint)
 
             start.Form.TabStreet.SelectedIndex = 1
             start.Form.VListViewStreet2.CMDNew.PerformClick()
-            Klick(start, Seite(b, 3, 2), MouseButtons.Left)
+            start.Klick(Seite(b, 3, 2), MouseButtons.Left)
             Assert.Same(P.tStreets2.ActivItem, b.SO_Street2) : Assert.Same(P.tStreets2.ActivItem, b.m_SOp.NW_Street2)
             Assert.Same(P.nullStreet, b.SO_Street)
 
             start.Form.TabStreet.SelectedIndex = 0
-            Klick(start, Seite(b, 4, 3), MouseButtons.Right)
+            start.Klick(Seite(b, 4, 3), MouseButtons.Right)
             Assert.Same(P.nullStreet, b.S_Street) : Assert.Same(P.nullStreet, b.m_Sp.N_Street)
             Assert.False(b.brauchtKreutzung(road, P.nullStreet))
         End Using
