@@ -33,6 +33,24 @@ Public Class OverlayTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Background tab: the picture is placed at its own size and the percent slider scales the
+    ''' placement just selected.
+    ''' </summary>
+    <Fact>
+    Public Sub BackgroundIsPlacedAtItsSizeAndScaled()
+        Using start As New MainFormStart
+            start.NeueKarte(10, 10)
+            start.Form.ToolTab.SelectedTab = start.Form.TabPage6
+            [Global].Projekt.tBackgroundPictures.Add(New clsPicture(New Bitmap(60, 30), ePictureOverlayArt.Background))
+            start.Klick(New PointF(200, 150))
+            Dim ov As clsPictureOverlay = [Global].Projekt.LayerBackgroundPictureOverlays.tDrawItems(0)
+            Assert.Equal(New RectangleF(170, 135, 60, 30), New RectangleF(ov.Left, ov.Top, ov.Width, ov.Height))
+            start.Form.VPercent_Back.Track_Percent.Value = 150
+            Assert.Equal(150, ov.vPercent)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub RandomRotationTurnsPlacedPicture()
         Using start As New MainFormStart
