@@ -355,7 +355,7 @@ Partial Public Class clsProjekt
         RandLayer.Draw(gr)
     End Sub
 
-    Public Sub DrawHexGrid(ByRef gr As Graphics, ByRef pen As Pen)
+    Public Sub DrawHexGrid(ByRef gr As Graphics, ByVal pen As Pen)
         Dim clip As RectangleF = gr.ClipBounds
         For Each h As clsHex In tHex
             If clip.IntersectsWith(h.RectangleF) Then gr.DrawPolygon(pen, h.EckenArray)
@@ -365,7 +365,7 @@ Partial Public Class clsProjekt
     ''' <summary>
     ''' The name stands centred, opt_HexNumberAbstand below the top edge of the hex.
     ''' </summary>
-    Public Sub DrawHexNumbers(ByRef gr As Graphics, ByRef font As Font, ByRef brush As Brush)
+    Public Sub DrawHexNumbers(ByRef gr As Graphics, ByVal font As Font, ByVal brush As Brush)
         Dim clip As RectangleF = gr.ClipBounds
         Dim sf As New StringFormat
         sf.Alignment = StringAlignment.Center
@@ -376,7 +376,7 @@ Partial Public Class clsProjekt
         Next
     End Sub
 
-    Public Sub DrawHexCenterDots(ByRef gr As Graphics, ByRef brush As Brush, ByVal width As Single)
+    Public Sub DrawHexCenterDots(ByRef gr As Graphics, ByVal brush As Brush, ByVal width As Single)
         Dim clip As RectangleF = gr.ClipBounds
         For Each h As clsHex In tHex
             If clip.IntersectsWith(h.RectangleF) Then
