@@ -11,14 +11,14 @@ Public Class vMiniMap
     ''' with no map the bitmap is dropped and the box shows white.
     ''' </summary>
     Public Sub update_Karte()
-        If Projekt Is Nothing Or Pic.Width < 1 Or Pic.Height < 1 Then
+        If Projekt Is Nothing Or Pic.ClientSize.Width < 1 Or Pic.ClientSize.Height < 1 Then
             m_Bild = Nothing
             Pic.Invalidate()
             Exit Sub
         End If
         Dim posX, posY As Single
-        Dim z As Single = ZoomDiesAuf(Projekt.MaxPoint.X, Projekt.MaxPoint.Y, Pic.Width, Pic.Height, posX, posY)
-        m_Bild = New Bitmap(Pic.Width, Pic.Height)
+        Dim z As Single = ZoomDiesAuf(Projekt.MaxPoint.X, Projekt.MaxPoint.Y, Pic.ClientSize.Width, Pic.ClientSize.Height, posX, posY)
+        m_Bild = New Bitmap(Pic.ClientSize.Width, Pic.ClientSize.Height)
         Dim g As Graphics = Graphics.FromImage(m_Bild)
         g.Clear(Color.White)
         g.TranslateTransform(posX, posY)
