@@ -26,6 +26,14 @@ Public Class AppTests
             Assert.Equal(nBreite / 2, start.Form.VMap1.Bild1.Width, 0)
             start.Form.CMDTrans3.Checked = True
             Assert.Equal(3, [Global].Projekt.nTransparentLevel)
+
+            ' A click low on the minimap scrolls the map there.
+            start.Form.TrackBarZoom.Value = 0
+            Application.DoEvents()
+            Dim pic As PictureBox = start.Form.VMiniMap1.Pic
+            GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+                .Invoke(pic, New Object() {New MouseEventArgs(MouseButtons.Left, 1, pic.ClientSize.Width \ 2, pic.ClientSize.Height * 3 \ 4, 0)})
+            Assert.True(start.Form.VMap1.Panel.AutoScrollPosition.Y < 0)
         End Using
     End Sub
 
