@@ -1,5 +1,3 @@
-Imports System.Drawing.Drawing2D
-
 ''' <summary>
 ''' The open map: the hex field, the item lists, the layers that draw them and the view options.
 ''' Stored whole with BinaryFormatter by SaveProjekt and LoadProjekt.
