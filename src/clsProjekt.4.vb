@@ -37,6 +37,7 @@ Partial Public Class clsProjekt
     ''' </summary>
     Public Sub KartenGrößeÄndern()
         HexFeldUmbauen(Nothing)
+        rGeländeEditierRing.initialisieren(Math.Max(fnr_Kartenbreite, fnr_Kartenhöhe))
     End Sub
 
     ''' <summary>

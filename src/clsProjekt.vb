@@ -429,6 +429,7 @@ Partial Public Class clsProjekt
         nTransparentValue = CInt(2.55 * TransLevels(nLevel) + 0.5)
         bTransparentOFF = (nLevel = 0)
         If vEineMap IsNot Nothing Then vEineMap.vRefresh()
+        If vEineMiniMap IsNot Nothing Then vEineMiniMap.update_Karte()
     End Sub
 #End Region
 

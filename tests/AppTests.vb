@@ -17,6 +17,21 @@ Public Class AppTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The sum of red, green and blue over the minimap's picture.
+    ''' </summary>
+    Private Shared Function Helligkeit(ByVal m As vMiniMap) As Long
+        Dim bmp As Bitmap = CType(GetType(vMiniMap).GetField("m_Bild", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(m), Bitmap)
+        Dim n As Long
+        For x As Integer = 0 To bmp.Width - 1
+            For y As Integer = 0 To bmp.Height - 1
+                Dim c As Color = bmp.GetPixel(x, y)
+                n += CLng(c.R) + c.G + c.B
+            Next
+        Next
+        Return n
+    End Function
+
     <Fact>
     Public Sub ZoomAndTransparency()
         Using start As New MainFormStart
@@ -24,8 +39,13 @@ Public Class AppTests
             Dim nBreite As Integer = start.Form.VMap1.Bild1.Width
             start.Form.TrackBarZoom.Value = 170
             Assert.Equal(nBreite / 2, start.Form.VMap1.Bild1.Width, 0)
+            ' The minimap turns pale with the map, and level 0 brings its colours back.
+            CType([Global].Projekt.tTerrain.DefaultItem, clsTerrain).vColor = Color.Green
             start.Form.CMDTrans3.Checked = True
             Assert.Equal(3, [Global].Projekt.nTransparentLevel)
+            Dim nBlass As Long = Helligkeit(start.Form.VMiniMap1)
+            start.Form.CMDTrans0.Checked = True
+            Assert.True(nBlass > Helligkeit(start.Form.VMiniMap1))
 
             ' A click low on the minimap scrolls the map there.
             start.Form.TrackBarZoom.Value = 0

@@ -84,6 +84,11 @@ Public Class MapCommandTests
             Assert.Same(P.tTerrain.DefaultItem, P(13, 9).fid_Terrain)
             Assert.Equal(100 * fFaktor, Erstes(P.LayerPictureOverlays.tDrawItems).Left, 3)
             Assert.Equal(13, P.fnr_Kartenbreite)
+            ' The radius reaches as far as the larger map allows: (10,0) is ten steps from (0,0).
+            start.Form.VListViewTerrain.CMDNew.PerformClick()
+            [Global].nTerrainRange = 10
+            start.Klick(P(0, 0).Mitte)
+            Assert.Same(P.tTerrain.ActivItem, P(10, 0).fid_Terrain)
         End Using
     End Sub
 
