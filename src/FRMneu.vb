@@ -117,19 +117,19 @@ Public Class FRMneu
   Me.fHexSizeMM = hex_size_mm
 
   Dim hex_size_punkte As Double
-  ' Converts millimetres to units of 0.254 mm (1/100 inch); 20 mm gives 78.74 units, shown as 0.79
-  ' inch.
-  hex_size_punkte = hex_size_mm / 0.254
+  ' Converts millimetres to points of 25.4/72 mm, the unit of the map; 20 mm gives 56.69 points,
+  ' shown as 0.79 inch.
+  hex_size_punkte = hex_size_mm / 0.35277777777777775
 
   Dim hex_size_inch As Double
-  hex_size_inch = hex_size_punkte / 100
+  hex_size_inch = hex_size_punkte / 72
   Dim hex_size As Double
   Dim hex_halbe_breite As Double
   hex_halbe_breite = hex_size_punkte / 2
 
   Dim hex_seite As Double
   ' Half the entered size over sqrt(3) is the X that makeTestEcken expects; its hex is 2*X*sqrt(3)
-  ' high, so the height equals the entered size (20 mm: X = 22.73, height 78.74).
+  ' high, so the height equals the entered size (20 mm: X = 16.37, height 56.69).
   hex_seite = hex_halbe_breite / CSng(System.Math.Sqrt(3))
 
   Me.fHexSize = hex_seite

@@ -34,6 +34,9 @@ Partial Module Functions
             End If
 
             pathKey.Flush()
+            pathKey.Close()
+            SoftwareKey.Close()
+            key1.Close()
 
             Return True
         Else
@@ -59,6 +62,8 @@ Partial Module Functions
             pathKey.SetValue("Author", sAuthor)
             pathKey.SetValue("Help", "on")
             pathKey.Flush()
+            pathKey.Close()
+            SoftwareKey.Close()
 
         Else
             Dim SoftwareKey As Microsoft.Win32.RegistryKey
@@ -77,6 +82,9 @@ Partial Module Functions
             End If
 
             pathKey.Flush()
+            pathKey.Close()
+            SoftwareKey.Close()
+            key1.Close()
 
         End If
         Return "1.1"

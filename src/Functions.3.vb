@@ -16,13 +16,16 @@ Module Functions
 
         ' Create an XmlSerializer instance (this can throw an exception).
 
-        Dim fs As New IO.FileStream(v.sName & ".xml", IO.FileMode.OpenOrCreate)
+        Dim fs As New IO.FileStream(v.sName & ".xml", IO.FileMode.Create)
         Dim xs As System.Xml.Serialization.XmlSerializer
-        xs = New System.Xml.Serialization.XmlSerializer(GetType(vItem), v.MyTypes)
+        Try
+            xs = New System.Xml.Serialization.XmlSerializer(GetType(vItem), v.MyTypes)
 
-        ' Serialize this class, and close the FileStream.
-        xs.Serialize(fs, v)
-        fs.Close()
+            ' Serialize this class, and close the FileStream.
+            xs.Serialize(fs, v)
+        Finally
+            fs.Close()
+        End Try
     End Sub
 
 
@@ -528,15 +531,18 @@ Module Functions
 
         Try
             If FileExists(sFilename) And FileNotNull(sFilename) Then
-                Dim fs As New IO.FileStream(sFilename, IO.FileMode.Open, IO.FileAccess.Read)
-                Dim bmp As Image = System.Drawing.Image.FromStream(fs, True)
-                fs.Close()
-                If bmp IsNot Nothing Then
-                    outBMP = New Bitmap(bmp)
-                    Return True
-                Else
-                    Return False
-                End If
+                Using fs As New IO.FileStream(sFilename, IO.FileMode.Open, IO.FileAccess.Read)
+                    Dim bmp As Image = System.Drawing.Image.FromStream(fs, True)
+                    If bmp IsNot Nothing Then
+                        ' The copy is made while the stream is open, since the image may read
+                        ' its pixels from it only now.
+                        outBMP = New Bitmap(bmp)
+                        bmp.Dispose()
+                        Return True
+                    Else
+                        Return False
+                    End If
+                End Using
             Else
                 Return False
             End If
@@ -751,7 +757,7 @@ Module Functions
         ' Für Programm: AllgemeinUtilities
         myOpenFileDialog.Multiselect = False
         myOpenFileDialog.InitialDirectory = sPfad
-        myOpenFileDialog.DefaultExt = "*." & sEndung
+        myOpenFileDialog.DefaultExt = sEndung
         myOpenFileDialog.Filter = sBeschreibung & " (*." & sEndung & " )|*." & sEndung & "|All files (*.*)|*.*"
         myOpenFileDialog.FilterIndex = 0
         myOpenFileDialog.RestoreDirectory = True
@@ -826,7 +832,7 @@ Module Functions
         extender.Enabled = False
         mySaveFileDialog.FileName = sFilename
         mySaveFileDialog.InitialDirectory = sPfad
-        mySaveFileDialog.DefaultExt = "*." & sEndung
+        mySaveFileDialog.DefaultExt = sEndung
         mySaveFileDialog.Filter = sBeschreibung & " (*." & sEndung & " )|*." & sEndung & "|All files (*.*)|*.*"
         mySaveFileDialog.FilterIndex = 0
         mySaveFileDialog.RestoreDirectory = True

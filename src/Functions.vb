@@ -48,27 +48,30 @@ Partial Module Functions
             Exit Sub
         End If
         bBeimFehlerschreiben = True
-        nFehler += 1
+        Try
+            nFehler += 1
 
-        Dim w As IO.StreamWriter
-        Dim s As String
-        s = "Nr.:" & nFehler & vbNewLine & ex.Message & vbNewLine & sZusatz & vbNewLine & ex.Source & vbNewLine & ex.StackTrace & vbNewLine & System.Environment.StackTrace & vbNewLine & vbNewLine
+            Dim w As IO.StreamWriter
+            Dim s As String
+            s = "Nr.:" & nFehler & vbNewLine & ex.Message & vbNewLine & sZusatz & vbNewLine & ex.Source & vbNewLine & ex.StackTrace & vbNewLine & System.Environment.StackTrace & vbNewLine & vbNewLine
 
-        bDEBUG()
-        If nFehler = 1 Then
-            w = New IO.StreamWriter("Fehler.txt", False, System.Text.Encoding.UTF8)
-            Dim sHead As String
-            sHead = "File: Fehler.txt " & Now() & vbNewLine & "Programm : " & sProgrammName & vbNewLine & "Version : " & sProgrammVersion & " " & sDEBUG & vbNewLine & vbNewLine
-            w.Write(sHead)
-        Else
-            w = New IO.StreamWriter("Fehler.txt", True, System.Text.Encoding.UTF8)
-        End If
-        w.Write(s)
-        w.Close()
-        ' The box comes only after the file is closed, so the entry is on disk even if the
-        ' user ends the program at the box.
-        MsgBox(ex.Message, MsgBoxStyle.Critical, "HexDraw")
-        bBeimFehlerschreiben = False
+            bDEBUG()
+            If nFehler = 1 Then
+                w = New IO.StreamWriter("Fehler.txt", False, System.Text.Encoding.UTF8)
+                Dim sHead As String
+                sHead = "File: Fehler.txt " & Now() & vbNewLine & "Programm : " & sProgrammName & vbNewLine & "Version : " & sProgrammVersion & " " & sDEBUG & vbNewLine & vbNewLine
+                w.Write(sHead)
+            Else
+                w = New IO.StreamWriter("Fehler.txt", True, System.Text.Encoding.UTF8)
+            End If
+            w.Write(s)
+            w.Close()
+            ' The box comes only after the file is closed, so the entry is on disk even if the
+            ' user ends the program at the box.
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "HexDraw")
+        Finally
+            bBeimFehlerschreiben = False
+        End Try
 
     End Sub
 
@@ -84,24 +87,27 @@ Partial Module Functions
             Exit Sub
         End If
         bBeimFehlerschreiben = True
-        nZuLangeZeile += 1
-        s = sZusatz
-        s += vbNewLine
+        Try
+            nZuLangeZeile += 1
+            s = sZusatz
+            s += vbNewLine
 
-        Dim w As IO.StreamWriter
-        bDEBUG()
+            Dim w As IO.StreamWriter
+            bDEBUG()
 
-        If nZuLangeZeile = 1 Then
-            w = New IO.StreamWriter("ZuLangeZeilen.txt", False, System.Text.Encoding.UTF8)
-            Dim sHead As String
-            sHead = "File: ZuLangeZeilen.txt " & Now() & vbNewLine & " " & sDEBUG & vbNewLine
-            w.Write(sHead)
-        Else
-            w = New IO.StreamWriter("ZuLangeZeilen.txt", True, System.Text.Encoding.UTF8)
-        End If
-        w.Write(s)
-        w.Close()
-        bBeimFehlerschreiben = False
+            If nZuLangeZeile = 1 Then
+                w = New IO.StreamWriter("ZuLangeZeilen.txt", False, System.Text.Encoding.UTF8)
+                Dim sHead As String
+                sHead = "File: ZuLangeZeilen.txt " & Now() & vbNewLine & " " & sDEBUG & vbNewLine
+                w.Write(sHead)
+            Else
+                w = New IO.StreamWriter("ZuLangeZeilen.txt", True, System.Text.Encoding.UTF8)
+            End If
+            w.Write(s)
+            w.Close()
+        Finally
+            bBeimFehlerschreiben = False
+        End Try
 
     End Sub
 
@@ -111,24 +117,27 @@ Partial Module Functions
             Exit Sub
         End If
         bBeimFehlerschreiben = True
+        Try
 
-        nDebugFileLine += 1
-        s += vbNewLine
-        bDEBUG()
+            nDebugFileLine += 1
+            s += vbNewLine
+            bDEBUG()
 
-        If nDebugFileLine = 1 Then
-            ' No encoding given, so the writer uses UTF-8 without a byte order mark, unlike
-            ' the other log files.
-            w = New IO.StreamWriter("DebugFile.txt", False)
-            Dim sHead As String
-            sHead = "File: DebugFile.txt " & Now() & vbNewLine & " " & sDEBUG & vbNewLine
-            w.Write(sHead)
-        Else
-            w = New IO.StreamWriter("DebugFile.txt", True)
-        End If
-        w.Write(s)
-        w.Close()
-        bBeimFehlerschreiben = False
+            If nDebugFileLine = 1 Then
+                ' No encoding given, so the writer uses UTF-8 without a byte order mark, unlike
+                ' the other log files.
+                w = New IO.StreamWriter("DebugFile.txt", False)
+                Dim sHead As String
+                sHead = "File: DebugFile.txt " & Now() & vbNewLine & " " & sDEBUG & vbNewLine
+                w.Write(sHead)
+            Else
+                w = New IO.StreamWriter("DebugFile.txt", True)
+            End If
+            w.Write(s)
+            w.Close()
+        Finally
+            bBeimFehlerschreiben = False
+        End Try
     End Sub
 
     ''' <summary>
@@ -144,21 +153,24 @@ Partial Module Functions
             Exit Sub
         End If
         bBeimFehlerschreiben = True
-        nFehler += 1
-        s = "Nr.:" & nFehler & vbNewLine & sZusatz & vbNewLine & vbNewLine
+        Try
+            nFehler += 1
+            s = "Nr.:" & nFehler & vbNewLine & sZusatz & vbNewLine & vbNewLine
 
-        bDEBUG()
-        If nFehler = 1 Then
-            w = New IO.StreamWriter("Fehler.txt", False, System.Text.Encoding.UTF8)
-            Dim sHead As String
-            sHead = "File: Fehler.txt " & Now() & vbNewLine & " " & sDEBUG & vbNewLine
-            w.Write(sHead)
-        Else
-            w = New IO.StreamWriter("Fehler.txt", True, System.Text.Encoding.UTF8)
-        End If
-        w.Write(s)
-        w.Close()
-        bBeimFehlerschreiben = False
+            bDEBUG()
+            If nFehler = 1 Then
+                w = New IO.StreamWriter("Fehler.txt", False, System.Text.Encoding.UTF8)
+                Dim sHead As String
+                sHead = "File: Fehler.txt " & Now() & vbNewLine & " " & sDEBUG & vbNewLine
+                w.Write(sHead)
+            Else
+                w = New IO.StreamWriter("Fehler.txt", True, System.Text.Encoding.UTF8)
+            End If
+            w.Write(s)
+            w.Close()
+        Finally
+            bBeimFehlerschreiben = False
+        End Try
 
     End Sub
 
@@ -168,43 +180,46 @@ Partial Module Functions
             Exit Sub
         End If
         bBeimFehlerschreiben = True
+        Try
 
-        ' OutputFileListe durchgehen suche Instanz mit Namen sDateiname 
-        ' vorhanden -> nehme Instanz 
-        ' noch nicht vorhanden, Erzeuge neues Objekt und add in Liste
+            ' OutputFileListe durchgehen suche Instanz mit Namen sDateiname 
+            ' vorhanden -> nehme Instanz 
+            ' noch nicht vorhanden, Erzeuge neues Objekt und add in Liste
 
-        Dim bGefunden As Boolean
-        Dim o As clsOutPutFile
-        For Each o In aOutPutFileListe
-            If o.sName = sDateiname Then
-                bGefunden = True
-                Exit For
+            Dim bGefunden As Boolean
+            Dim o As clsOutPutFile
+            For Each o In aOutPutFileListe
+                If o.sName = sDateiname Then
+                    bGefunden = True
+                    Exit For
+                End If
+            Next
+            If bGefunden = False Then
+                o = New clsOutPutFile
+                o.sName = sDateiname
+                aOutPutFileListe.Add(o)
+
             End If
-        Next
-        If bGefunden = False Then
-            o = New clsOutPutFile
-            o.sName = sDateiname
-            aOutPutFileListe.Add(o)
 
-        End If
+            ' o is either the match found above or the new entry; a count of 1 means this file is
+            ' overwritten and gets a header.
+            o.nTextZeile += 1
+            nTextZeile = o.nTextZeile
 
-        ' o is either the match found above or the new entry; a count of 1 means this file is
-        ' overwritten and gets a header.
-        o.nTextZeile += 1
-        nTextZeile = o.nTextZeile
+            Dim w As IO.StreamWriter
 
-        Dim w As IO.StreamWriter
-
-        bDEBUG()
-        If nTextZeile = 1 Then
-            w = New IO.StreamWriter(sDateiname, False, System.Text.Encoding.UTF8)
-            w.Write("File: " & sDateiname & " " & Now() & vbNewLine & " " & sDEBUG & vbNewLine)
-        Else
-            w = New IO.StreamWriter(sDateiname, True, System.Text.Encoding.UTF8)
-        End If
-        w.WriteLine(sText)
-        w.Close()
-        bBeimFehlerschreiben = False
+            bDEBUG()
+            If nTextZeile = 1 Then
+                w = New IO.StreamWriter(sDateiname, False, System.Text.Encoding.UTF8)
+                w.Write("File: " & sDateiname & " " & Now() & vbNewLine & " " & sDEBUG & vbNewLine)
+            Else
+                w = New IO.StreamWriter(sDateiname, True, System.Text.Encoding.UTF8)
+            End If
+            w.WriteLine(sText)
+            w.Close()
+        Finally
+            bBeimFehlerschreiben = False
+        End Try
 
     End Sub
 #End Region

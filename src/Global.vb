@@ -263,9 +263,12 @@ Module [Global]
         formatter = New BinaryFormatter
         stream = New FileStream(Projekt.sFilename, FileMode.Create, FileAccess.Write)
         frmLoad.Pro("Save", 1)
-        formatter.Serialize(stream, Projekt)
-        stream.Close()
-        frmLoad.Beenden()
+        Try
+            formatter.Serialize(stream, Projekt)
+        Finally
+            stream.Close()
+            frmLoad.Beenden()
+        End Try
         Projekt.bDidSave()
     End Sub
 
@@ -285,8 +288,15 @@ Module [Global]
 
         stream = New FileStream(sFilename, FileMode.Open)
         formatter = New BinaryFormatter
+        formatter.Binder = New clsKartenBinder
 
-        Projekt = CType(formatter.Deserialize(stream), clsProjekt)
+        Try
+            Projekt = CType(formatter.Deserialize(stream), clsProjekt)
+        Catch
+            stream.Close()
+            frmLoad.Beenden()
+            Throw
+        End Try
 
         If Projekt.m_HexFeld Is Nothing Then
             frmLoad.Beenden()
@@ -321,6 +331,27 @@ Module [Global]
         Return True
     End Function
 
+
+    ''' <summary>
+    ''' A map file names the types that BinaryFormatter builds from it. Only the program's own
+    ''' classes and the drawing types and lists they hold are built; any other type stops the load
+    ''' with a SerializationException before an object of it is made.
+    ''' </summary>
+    Private Class clsKartenBinder
+        Inherits Runtime.Serialization.SerializationBinder
+
+        Public Overrides Function BindToType(ByVal assemblyName As String, ByVal typeName As String) As Type
+            Dim t As Type = Type.GetType(typeName & ", " & assemblyName, False)
+            If t Is Nothing OrElse Not bKartenTyp(t) Then Throw New Runtime.Serialization.SerializationException("A map holds no " & typeName)
+            Return t
+        End Function
+
+        Private Shared Function bKartenTyp(ByVal t As Type) As Boolean
+            If t.IsArray Then Return bKartenTyp(t.GetElementType)
+            If t.Assembly Is GetType(clsProjekt).Assembly Or t.Assembly Is GetType(Color).Assembly Or t.IsPrimitive Or t Is GetType(String) Then Return True
+            Return t.IsGenericType AndAlso t.GetGenericTypeDefinition Is GetType(List(Of )) AndAlso bKartenTyp(t.GetGenericArguments(0))
+        End Function
+    End Class
 
     Public Sub NewProjekt()
 
@@ -609,9 +640,9 @@ Module [Global]
         formatMitte = StringFormat.GenericTypographic
         formatRechts = StringFormat.GenericTypographic
 
-        formatLinks.Alignment = StringAlignment.Center
+        formatLinks.Alignment = StringAlignment.Near
         formatMitte.Alignment = StringAlignment.Center
-        formatRechts.Alignment = StringAlignment.Center
+        formatRechts.Alignment = StringAlignment.Far
 
         areaPen2.DashStyle = DashStyle.Dash
         areaPen1.DashStyle = DashStyle.Dash

@@ -77,12 +77,13 @@ Module Help
     Public Sub showHint(ByVal hintNumber As Integer)
 
         If bhelpOk = False Then Exit Sub
-        Dim frm As New FRMRemember
         Dim zint As clsZint = getHint(hintNumber)
         If zint Is Nothing Then Exit Sub
         If zint.nNotAgain <> 0 Then Exit Sub
+        Dim frm As New FRMRemember
         frm.init(zint)
         frm.ShowDialog()
+        frm.Dispose()
         SaveSettings()
 
     End Sub

@@ -1153,6 +1153,8 @@ Partial Public Class clsHex
         ' none. This keeps every line through a junction meeting at one point. The middle is
         ' always walked.
         If bOnLöschen = True Or Me Is Projekt.nullHex Then Return
+        ShiftPoint.X = 0
+        ShiftPoint.Y = 0
         'First Punkt
 
 
@@ -1185,6 +1187,8 @@ Partial Public Class clsHex
 
         ' The same rules apply on the second layer, using braucht2Kreutzung and Street2Lines.
         If bOnLöschen = True Or Me Is Projekt.nullHex Then Return
+        ShiftPoint.X = 0
+        ShiftPoint.Y = 0
         'First Punkt
 
 
@@ -1828,6 +1832,7 @@ Partial Public Class clsHex
             hexPen = New Pen(Color.White, Projekt.Options.opt_HexGridWidth)
 
             gr.DrawPolygon(hexPen, m_EckenArray)
+            hexPen.Dispose()
         End If
 
 

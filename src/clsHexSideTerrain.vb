@@ -229,6 +229,10 @@ Imports System.Runtime.Serialization
 
 
 
+        Else
+            ' Without its image the hexside is drawn in a colour, as a new one is.
+            m_Color = Functions.randomColor()
+            Functions.make5TransparentPen(m_Pen, m_Color, m_Breite)
         End If
         makeRoundPens()
         m_Path = New Drawing2D.GraphicsPath
@@ -305,7 +309,9 @@ Imports System.Runtime.Serialization
             gr.FillRectangle(m_TextureBrush, r2)
         Else
             ' The swatch uses the colour of the level-0 pen.
-            gr.FillRectangle(New SolidBrush(m_Pen(0).Color), r2)
+            Using b As New SolidBrush(m_Pen(0).Color)
+                gr.FillRectangle(b, r2)
+            End Using
 
         End If
         gr.DrawString(m_sName, Functions.ListFont, Brushes.Black, Left + m_rect.Height + 4, Top - (5) + (m_rect.Height / 2))

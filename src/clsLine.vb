@@ -164,6 +164,8 @@ Imports System.Drawing
     Public Sub makeStraitLine()
         m_pointsArray(1) = EinDrittelPunkt(m_pointsArray(0), m_pointsArray(3))
         m_pointsArray(2) = ZweiDrittelPunkt(m_pointsArray(0), m_pointsArray(3))
+        m_Path.Reset()
+        m_Path.AddCurve(m_pointsArray)
     End Sub
 
     ''' <summary>
@@ -801,7 +803,7 @@ Imports System.Drawing
     Private Sub addPoint(ByVal p As PointF, ByVal at As Integer)
         Dim ash(UBound(m_pointsArray) + 1) As PointF, i As Integer, j As Integer
         j = 0
-        For i = 0 To UBound(m_pointsArray)
+        For i = 0 To UBound(ash)
             If i <> at Then
                 ash(i).X = m_pointsArray(j).X
                 ash(i).Y = m_pointsArray(j).Y
@@ -811,7 +813,7 @@ Imports System.Drawing
                 ash(i).Y = p.Y
             End If
         Next i
-        ReDim m_pointsArray(UBound(m_pointsArray))
+        ReDim m_pointsArray(UBound(ash))
         For i = 0 To UBound(m_pointsArray)
             m_pointsArray(i).X = ash(i).X
             m_pointsArray(i).Y = ash(i).Y
@@ -852,5 +854,7 @@ Imports System.Drawing
             m_pointsArray(a).X += shiftX
             m_pointsArray(a).Y += shiftY
         Next a
+        m_Path.Reset()
+        m_Path.AddCurve(m_pointsArray)
     End Sub
 End Class

@@ -12,8 +12,9 @@ Imports System.Drawing.Drawing2D
     Const KreisGröße As Single = 1.8F
 
     Sub New()
-        ' Four corners, all at the origin.
+        ' Four corners, all at the origin, none of them selected.
         ReDim m_pointsArray(3)
+        nSelctedPoint = -1
     End Sub
 
     Private Sub MakeBounds()
@@ -155,12 +156,13 @@ Imports System.Drawing.Drawing2D
         ri = KreisGröße
         Dim rc As New RectangleF(0, 0, ri, ri)
         'Hit Test am Poligon
-        Dim p As New System.Drawing.Drawing2D.GraphicsPath
-        p.StartFigure()
-        p.AddPolygon(m_pointsArray)
-        If p.IsVisible(X, Y) Then
-            Return True
-        End If
+        Using p As New System.Drawing.Drawing2D.GraphicsPath
+            p.StartFigure()
+            p.AddPolygon(m_pointsArray)
+            If p.IsVisible(X, Y) Then
+                Return True
+            End If
+        End Using
         'Hit Test am Ecken selektierter Poligone
         If m_bSelected Then
             For i = 0 To UBound(m_pointsArray)
@@ -426,6 +428,7 @@ Imports System.Drawing.Drawing2D
             m_pointsArray(i).X = temp(i).X
             m_pointsArray(i).Y = temp(i).Y
         Next
+        MakeBounds()
         ' Indices have shifted, so the point selection is cleared.
         nSelctedPoint = -1
     End Sub

@@ -363,10 +363,12 @@
     Public Sub DrawMittelLinie(ByRef gr As Graphics)
         Dim PageLine As New Pen(Color.Black, 0.2)
         gr.DrawLine(PageLine, m_fMittelLinieLeft, m_RecSpalteLinks.Top, m_fMittelLinieLeft, m_RecFuß.Top)
+        PageLine.Dispose()
     End Sub
     Public Sub DrawKopfLinie(ByRef gr As Graphics)
         Dim PageLine As New Pen(Color.Black, 0.2)
         gr.DrawLine(PageLine, m_RecDruck.Left, m_RecSpalteLinks.Top, m_RecDruck.Left + m_RecDruck.Width, m_RecSpalteLinks.Top)
+        PageLine.Dispose()
     End Sub
     Public Sub DrawOutlines(ByRef gr As Graphics)
         Dim grState As Drawing2D.GraphicsState = gr.Save
@@ -653,6 +655,7 @@
         ret.m_nBeginneMitSeitenZahl = m_nBeginneMitSeitenZahl
         ret.m_bMitAlpha = bMitAlpha
         ret.m_bMitRegister = m_bMitRegister
+        ret.m_RegisterBreite = m_RegisterBreite
         ret.Berechnen()
         Return ret
     End Function

@@ -42,7 +42,7 @@ Public Class clsStopUhr
         Return tsZwischenZeit.TotalSeconds
     End Function
     Public Function StopAndStart(Optional ByVal sVorgang As String = "", Optional ByVal bSilent As Boolean = False) As Double
-        StopIt("", bSilent)
+        StopAndStart = StopIt("", bSilent)
         Start(sVorgang)
     End Function
 End Class

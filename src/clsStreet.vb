@@ -384,11 +384,13 @@ Public Class clsStreet
             ' widen an outline instead of the centre line.
             Me.m_Path2 = m_Path.Clone
             Me.m_Path2.Widen(penBlack, matrix, 0.001)
+            penBlack.Dispose()
 
             Me.m_KreisPath2 = m_KreisPath.Clone
             ' A pen of width vBreite2 reaches vBreite2/2 beyond each circle's edge, which matches
             ' the strip's margin on each side.
             Me.m_KreisPath2.Widen(widen2, matrix, 0.001)
+            widen2.Dispose()
             ' Winding fill keeps overlapping parts of the ring solid instead of cancelling them
             ' out.
             Me.m_KreisPath2.FillMode = FillMode.Winding
@@ -404,6 +406,7 @@ Public Class clsStreet
 
 
         Me.m_Path.Widen(widen1, matrix, 0.001)
+        matrix.Dispose()
     End Sub
 
 

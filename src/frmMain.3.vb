@@ -125,7 +125,7 @@ Partial Public Class FRMMain
         ' Skip while bOnLoad is set, because setting menu state from code during loading also
         ' raises these events.
         If bOnLoad = True Then Exit Sub
-        bShowPrintRanges = False
+        bShowPrintRanges = PrintRangesToolStripMenuItem.Checked
     End Sub
 
     Private Sub PrintRangesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintRangesToolStripMenuItem.Click
@@ -203,6 +203,8 @@ Partial Public Class FRMMain
                 Else
                     writeRegKey()
                 End If
+            Else
+                writeRegKey()
             End If
         Else
             writeRegKey()
@@ -623,7 +625,7 @@ Partial Public Class FRMMain
             f.init("Load", 2)
             f.Show()
             f.Pro("Load Bitmap... ", 1)
-            objPict = New clsPicture(file, ePictureOverlayArt.UnderLay)
+            objPict = New clsPicture(file, ePictureOverlayArt.Overlay)
             Projekt.tOverlays.Add(objPict.g)
             Projekt.tOverlays.hitItem(objPict.g)
             f.Beenden()

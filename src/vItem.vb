@@ -252,30 +252,30 @@ Public MustInherit Class vItem
 
         For i = 0 To nFields
             a = f(i)
-            sName = sName & a.Name
+            sVar = sVar & a.Name
 
             Select Case a.FieldType.ToString
 
                 Case "System.String"
-                    sVar = sVar & a.Name & " nvarchar(200) NULL"
+                    sVar = sVar & " nvarchar(200) NULL"
                 Case "System.Int32"
-                    sVar = sVar & a.Name & " nvarchar(200) NULL"
+                    sVar = sVar & " nvarchar(200) NULL"
 
                 Case "System.Single", "System.Double"       ' , oder . ?
-                    sVar = sVar & a.Name & " nvarchar(200) NULL"
+                    sVar = sVar & " nvarchar(200) NULL"
 
                 Case Else
-                    sVar = sVar & a.GetValue(Me).ToString
+                    sVar = sVar & " nvarchar(200) NULL"
 
             End Select
 
             If i < nFields Then
-                sName = sName & ", "
+                sVar = sVar & ", "
             End If
 
         Next
 
-        s = s & ")"
+        s = s & sVar & ")"
 
         Return s
 
@@ -325,7 +325,7 @@ Public MustInherit Class vItem
                     sVars = sVars & Replace(a.GetValue(Me).ToString, ",", ".")
 
                 Case Else
-                    sVars = sVars & a.GetValue(Me).ToString
+                    sVars = sVars & "'" & Replace(a.GetValue(Me).ToString, "'", "''") & "'"
 
             End Select
 

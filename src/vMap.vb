@@ -457,6 +457,7 @@ Public Class vMap
         ' The lookup must happen before m_zoom changes, because the point was measured at the old
         ' zoom.
         newhex = sherlock_hex(oldhex, newX, newY, m_zoom)
+        Dim fAlterZoom As Single = m_zoom
         m_zoom = value
         ' With no hex at the centre, the flag is reset and the plain Zoom setter resizes without
         ' re-centering.
@@ -469,7 +470,8 @@ Public Class vMap
 
         neww = (Projekt.MaxPoint.X + Projekt.fHalbeRandBreite - Projekt.X_RandBreite) * m_zoom
         Newh = (Projekt.MaxPoint.Y) * m_zoom
-        ' Resizing and scrolling are skipped when either dimension would exceed MaximumMapsize.
+        ' Resizing and scrolling are skipped when either dimension would exceed MaximumMapsize, and
+        ' the zoom stays as it was.
         If neww <= MaximumMapsize And Newh <= MaximumMapsize Then
             ' Layout is suspended so the new size and the new scroll position are applied
             ' together.
@@ -485,6 +487,8 @@ Public Class vMap
             Bild1.ResumeLayout(False)
             Bild1.Invalidate()
             Panel.ResumeLayout(True)
+        Else
+            m_zoom = fAlterZoom
         End If
         bOnCenterMap = False
     End Sub
@@ -497,6 +501,7 @@ Public Class vMap
         Set(ByVal value As Single)
             Try
                 ' The value is stored even without a project, so a later init sizes Bild1 with it.
+                Dim fAlterZoom As Single = m_zoom
                 m_zoom = value
                 If Projekt Is Nothing Then Exit Property
                 Dim neww As Int32, Newh As Int32
@@ -510,6 +515,8 @@ Public Class vMap
                     Bild1.Height = Newh
                     Bild1.ResumeLayout()
                     Bild1.Invalidate()
+                Else
+                    m_zoom = fAlterZoom
                 End If
             Catch ex As Exception
                 ' Errors are reported through Fehler instead of reaching the caller.

@@ -5,10 +5,11 @@ Public Class vWinkel
     Sub init(ByVal v As vItem)
         If v Is Nothing Then reset() : Exit Sub
         bReset = False
-        m_vItem = v
-        Dim K As vInterface.vOverlay = m_vItem
-        ' vWinkel must lie in -180 to 180, the slider's range, or setting Value throws.
+        Dim K As vInterface.vOverlay = v
+        ' vWinkel must lie in -180 to 180, the slider's range, or setting Value throws. The item is
+        ' taken only after, so the ValueChanged handler leaves it and the project as they are.
         Track_Winkel.Value = K.vWinkel
+        m_vItem = v
         DegreeTXT.Text = tStr(Track_Winkel.Value) & "°"
     End Sub
     Sub reset()
