@@ -14,6 +14,8 @@ Public Class AppTests
             Assert.False([Global].Projekt.Options.opt_bShowHexNumbers)
             Assert.False([Global].Projekt.Options.opt_bMitRand)
             Assert.True([Global].Projekt.bDoIHaveToSave)
+            start.Form.PrintRangesToolStripMenuItem.PerformClick()
+            Assert.True(bShowPrintRanges)
         End Using
     End Sub
 
@@ -55,6 +57,26 @@ Public Class AppTests
                 .Invoke(pic, New Object() {New MouseEventArgs(MouseButtons.Left, 1, pic.ClientSize.Width \ 2, pic.ClientSize.Height * 3 \ 4, 0)})
             Assert.True(start.Form.VMap1.Panel.AutoScrollPosition.Y < 0)
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' A map too large for the largest zoom, opened from the command line: the zoom stays at the
+    ''' one the map picture is sized for.
+    ''' </summary>
+    <Fact>
+    Public Sub ZoomStopsWhereTheMapOutgrowsItsPicture()
+        Dim sFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "AppTestsLarge.hm")
+        [Global].Projekt = New clsProjekt(19, 19, 100, 100, Color.White)
+        [Global].Projekt.Options.SetDefaultOptions()
+        [Global].Projekt.sFilename = sFile
+        SaveProjekt()
+        Using start As New MainFormStart(sFile)
+            Dim P As clsProjekt = [Global].Projekt
+            Assert.Equal(sFile, P.sFilename)
+            start.Form.TrackBarZoom.Value = 0
+            Assert.Equal(CInt((P.MaxPoint.X + P.fHalbeRandBreite - P.X_RandBreite) * start.Form.VMap1.Zoom), start.Form.VMap1.Bild1.Width)
+        End Using
+        IO.File.Delete(sFile)
     End Sub
 
     ''' <summary>
@@ -126,6 +148,24 @@ Public Class AppTests
             AntworteMeldung("No")
             start.Form.Close()
             Assert.False(start.Form.Visible)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Closing with the map saved stores the help setting: the next start shows the panel so.
+    ''' </summary>
+    <Fact>
+    Public Sub ClosingASavedMapKeepsTheHelpSettingForTheNextStart()
+        Dim bZu As Boolean
+        Using start As New MainFormStart
+            start.NeueKarte(5, 5)
+            [Global].Projekt.bDidSave()
+            start.Form.ShowHelpToolStripMenuItem.PerformClick()
+            bZu = start.Form.SplitContainer1.Panel2Collapsed
+            start.Form.Close()
+        End Using
+        Using start As New MainFormStart
+            Assert.Equal(bZu, start.Form.SplitContainer1.Panel2Collapsed)
         End Using
     End Sub
 

@@ -4,18 +4,18 @@ Imports System.Reflection
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' The main form as My.Application starts it, with no map open: the command line is empty, as
-''' Run sets it from Main's arguments, and the default instance My.Forms.FRMMain is shown, so
-''' FRMMain_Load runs. Dispose closes it without the save question.
+''' The main form as My.Application starts it: the command line holds args, as Run sets it from
+''' Main's arguments, and the default instance My.Forms.FRMMain is shown, so FRMMain_Load runs and
+''' opens a map given there. Dispose closes it without the save question.
 ''' </summary>
 Public Class MainFormStart
     Implements IDisposable
 
     Public ReadOnly Form As FRMMain
 
-    Public Sub New()
+    Public Sub New(ParamArray ByVal args() As String)
         GetType(ApplicationServices.ConsoleApplicationBase).GetProperty("InternalCommandLine", BindingFlags.NonPublic Or BindingFlags.Instance) _
-            .SetValue(Global.Editor.My.MyProject.Application, New ObjectModel.ReadOnlyCollection(Of String)(New String() {}), Nothing)
+            .SetValue(Global.Editor.My.MyProject.Application, New ObjectModel.ReadOnlyCollection(Of String)(args), Nothing)
         [Global].Projekt = Nothing
         Form = Global.Editor.My.MyProject.Forms.FRMMain
         Form.Show()

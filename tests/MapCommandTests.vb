@@ -81,6 +81,8 @@ Public Class MapCommandTests
             ' The kept lines sit on the corners and centres of the larger hexes.
             Nah(h.EckenArray(4), h.HexsideLines(eLineType.mitte).Curve(0))
             Nah(h.m_SOp.Mitte, h.StreetLines(eLineType.rechts).Curve(3))
+            ' The line is hit where it now lies.
+            Nah(h.HexsideLines(eLineType.mitte).Curve(3), h.HexsideLines(eLineType.mitte).Path.GetLastPoint())
             Assert.Same(P.tTerrain.DefaultItem, P(13, 9).fid_Terrain)
             Assert.Equal(100 * fFaktor, Erstes(P.LayerPictureOverlays.tDrawItems).Left, 3)
             Assert.Equal(13, P.fnr_Kartenbreite)

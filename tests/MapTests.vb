@@ -24,6 +24,8 @@ Public Class MapTests
             Assert.Equal("Mapsize: " & Format(breite, "n") & " cm x " & Format(höhe, "n") & " cm", sGröße)
             Assert.Equal(CInt(p.MaxPoint.Y), start.Form.VMap1.Bild1.Height)
             Assert.EndsWith("HexMap1.hm", start.Form.Text)
+            ' The 20 mm of the dialog are the hex's height in points.
+            Assert.Equal(20 / 0.35277777777777775, dieHexecken.hmaxy, 2)
         End Using
     End Sub
 
@@ -68,6 +70,24 @@ Public Class MapTests
             Assert.Equal(gespeichert.MaxPoint, [Global].Projekt.MaxPoint)
             Assert.Equal(dieHexecken.hmaxy, 2 * 20 * CSng(Math.Sqrt(3)), 3)
             Assert.Same([Global].Projekt(2, 2), sherlock_hex(Nothing, [Global].Projekt(2, 2).Mitte.X, [Global].Projekt(2, 2).Mitte.Y, 1))
+        End Using
+        File.Delete(sFile)
+    End Sub
+
+    ''' <summary>
+    ''' A file that holds something other than a map is refused before its objects are made, and
+    ''' the loading window closes.
+    ''' </summary>
+    <Fact>
+    Public Sub FileOfAnotherKindIsRefused()
+        Dim sFile As String = Path.Combine(Path.GetTempPath(), "MapTestsOther.hm")
+        Using fs As New FileStream(sFile, FileMode.Create)
+            Dim formatter As New Runtime.Serialization.Formatters.Binary.BinaryFormatter
+            formatter.Serialize(fs, New Text.StringBuilder("no map"))
+        End Using
+        Using start As New MainFormStart
+            Assert.Throws(Of Runtime.Serialization.SerializationException)(Function() LoadProjekt(sFile))
+            Assert.Empty(Application.OpenForms.OfType(Of FRMLoading))
         End Using
         File.Delete(sFile)
     End Sub

@@ -19,6 +19,22 @@ Public Class OverlayTests
         Return pic
     End Function
 
+    ''' <summary>
+    ''' The error log that a picture load writes to: a write that fails leaves it open for the next.
+    ''' </summary>
+    <Fact>
+    Public Sub ErrorLogWritesAgainAfterAFailedWrite()
+        Using start As New MainFormStart
+            Dim sLog As String = IO.Path.Combine(sPfad, "Fehler.txt")
+            IO.File.Delete(sLog)
+            IO.Directory.CreateDirectory(sLog)
+            Assert.ThrowsAny(Of Exception)(Sub() Fehler("first"))
+            IO.Directory.Delete(sLog)
+            Fehler("second")
+            Assert.Contains("second", IO.File.ReadAllText(sLog))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub LeftClickPlacesActivePictureCentredOnIt()
         Using start As New MainFormStart
