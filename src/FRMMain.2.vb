@@ -191,7 +191,7 @@ Partial Public Class FRMMain
 
 
         VListViewBackGround.init([Global].Projekt.tBackgroundPictures, OpenToolStripButton.Image)
-        VListViewOverlay.SetConectedControls()
+        VListViewBackGround.SetConectedControls()
         VListViewBackGround.bEigenesNamensHandling = True
 
 
