@@ -166,6 +166,9 @@ Public Class AppTests
         End Using
         Using start As New MainFormStart
             Assert.Equal(bZu, start.Form.SplitContainer1.Panel2Collapsed)
+            ' The setting goes back for the tests after this one.
+            start.Form.ShowHelpToolStripMenuItem.PerformClick()
+            start.Form.Close()
         End Using
     End Sub
 
