@@ -463,6 +463,7 @@ Public Class vMap
         ' re-centering.
         If newhex Is Nothing Then
             bOnCenterMap = False
+            m_zoom = fAlterZoom
             Zoom = value
             Exit Sub
         End If

@@ -2,10 +2,11 @@ Public Class vPercent
     Dim m_vItem As vItem
     Public Sub init(ByVal v As vItem)
         If v Is Nothing Then reset() : Exit Sub
+        m_vItem = Nothing
         If v Is Nothing Then Exit Sub
         Dim K As vInterface.vOverlay = v
-        ' vPercent must lie in 10 to 200, or setting Value throws. The item is taken only after, so
-        ' the ValueChanged handler leaves it and the project as they are.
+        ' vPercent must lie in 10 to 200, or setting Value throws. No item is held meanwhile, so
+        ' the ValueChanged handler leaves the items and the project as they are.
         Track_Percent.Value = K.vPercent
         m_vItem = v
         DegreeTXT.Text = tStr(Track_Percent.Value) & "%"

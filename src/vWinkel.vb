@@ -5,9 +5,10 @@ Public Class vWinkel
     Sub init(ByVal v As vItem)
         If v Is Nothing Then reset() : Exit Sub
         bReset = False
+        m_vItem = Nothing
         Dim K As vInterface.vOverlay = v
-        ' vWinkel must lie in -180 to 180, the slider's range, or setting Value throws. The item is
-        ' taken only after, so the ValueChanged handler leaves it and the project as they are.
+        ' vWinkel must lie in -180 to 180, the slider's range, or setting Value throws. No item is
+        ' held meanwhile, so the ValueChanged handler leaves the items and the project as they are.
         Track_Winkel.Value = K.vWinkel
         m_vItem = v
         DegreeTXT.Text = tStr(Track_Winkel.Value) & "°"
