@@ -50,4 +50,52 @@ Partial Class FRMMain
     Friend WithEvents VBildCMD_Street2 As vBildCMD
     Friend WithEvents VBreite_Street2 As vBreite
     Friend WithEvents VFarbCMD_Street2 As vFarbCMD
+    Friend WithEvents VBildCMD_Street As Editor.vBildCMD
+    Friend WithEvents VBreite_Street As Editor.vBreite
+    Friend WithEvents VFarbCMD_Street As Editor.vFarbCMD
+    Friend WithEvents TabPage4 As System.Windows.Forms.TabPage
+    Friend WithEvents CMDEditOverLayBitMap As System.Windows.Forms.Button
+    Friend WithEvents CHKSelectHex As System.Windows.Forms.CheckBox
+    Friend WithEvents PicLayerTab As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage7 As System.Windows.Forms.TabPage
+    Friend WithEvents VListViewUnderlay As Editor.vListView
+    Friend WithEvents TabPage8 As System.Windows.Forms.TabPage
+    Friend WithEvents VListViewOverlay As Editor.vListView
+    Friend WithEvents TabPage10 As System.Windows.Forms.TabPage
+    Friend WithEvents VListViewTopLayer As Editor.vListView
+    Friend WithEvents VWinkel_OVERLAY As Editor.vWinkel
+    Friend WithEvents TabPage5 As System.Windows.Forms.TabPage
+    Friend WithEvents VFontCMDText As Editor.vFont
+    Friend WithEvents VFarbCMD_Text As Editor.vFarbCMD
+    Friend WithEvents VWinkel_TXT As Editor.vWinkel
+    Friend WithEvents TabPage6 As System.Windows.Forms.TabPage
+    Friend WithEvents VWinkel_Back As Editor.vWinkel
+    Friend WithEvents VListViewBackGround As Editor.vListView
+    Friend WithEvents TXTHelp As System.Windows.Forms.TextBox
+    Friend WithEvents VMiniMap1 As Editor.vMiniMap
+    Friend WithEvents EditHexgridToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VPercent_Back As Editor.vPercent
+    Friend WithEvents SizeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents ShiftMapToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PrintRangesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AboutHexDraw10ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ShowHelpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMDEditTextureBitmap As System.Windows.Forms.Button
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents OrderHexDraw10ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ClearMapToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolTab As System.Windows.Forms.TabControl
+    Friend WithEvents BorderToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents CHK60degree As System.Windows.Forms.CheckBox
+    Friend WithEvents CHKoneDegree As System.Windows.Forms.CheckBox
+    Friend WithEvents CHKRandomRotation As System.Windows.Forms.CheckBox
+    Friend WithEvents CHKRandomHexside As System.Windows.Forms.CheckBox
 End Class
