@@ -3,7 +3,7 @@
 ''' </summary>
 Public NotInheritable Class FRMAboutBox
 
-    Private Sub AboutBox1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FRMAboutBox_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Set the title of the form.
         Dim applicationTitle As String
         ' An empty assembly Title would give the caption "About ", so the assembly name is used

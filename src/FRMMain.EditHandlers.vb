@@ -405,7 +405,7 @@ Partial Public Class FRMMain
         If frm.bOK Then
             ' The old hex size is kept before it is overwritten, because HexGrößeÄndern takes the
             ' ratio new / old. Going from 50 to 75 passes 1.5.
-            Dim size As Single = Projekt.fHexgröße
+            Dim fAlteHexgröße As Single = Projekt.fHexgröße
             Projekt.fHexgröße = frm.fHexSize
             Projekt.fHexgrößeMM = frm.fHexSizeMM
             Projekt.fnr_Kartenbreite = frm.nSpalten - 1
@@ -414,7 +414,7 @@ Partial Public Class FRMMain
             ' placed items are rescaled. After that the map and minimap reload.
             Projekt.makeecken(Projekt.fHexgröße)
             Projekt.KartenGrößeÄndern()
-            Projekt.HexGrößeÄndern(Projekt.fHexgröße / size, 0, 0)
+            Projekt.HexGrößeÄndern(Projekt.fHexgröße / fAlteHexgröße, 0, 0)
             PrintRangesToolStripMenuItem.Checked = False
             VMap1.init()
             VMiniMap1.update_Karte()
@@ -422,15 +422,15 @@ Partial Public Class FRMMain
     End Sub
 
     Private Sub OrderHexDraw10ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OrderHexDraw10ToolStripMenuItem.Click
-        Dim neweburl As String = ""
+        Dim sOrderURL As String = ""
 
-        neweburl = regGetBuyURL("Northwind-Tools", "HexDraw", "0")
+        sOrderURL = regGetBuyURL("Northwind-Tools", "HexDraw", "0")
 
         ' An empty result from the registry lookup falls back to the fixed order address.
-        If neweburl = "" Then
-            neweburl = "https://www.regnow.com/softsell/nph-softsell.cgi?item=YOUR-ITEM-ID"
+        If sOrderURL = "" Then
+            sOrderURL = "https://www.regnow.com/softsell/nph-softsell.cgi?item=YOUR-ITEM-ID"
         End If
-        Process.Start(neweburl)
+        Process.Start(sOrderURL)
     End Sub
 
     Private Sub ShowTheManualToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowTheManualToolStripMenuItem.Click
@@ -470,7 +470,7 @@ Partial Public Class FRMMain
         bOnEvent = False
     End Sub
 
-    Private Sub CHKRandomTextRotation_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CHKRandomRotationText.CheckedChanged
+    Private Sub CHKRandomRotationText_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CHKRandomRotationText.CheckedChanged
         bRandomTextWinkel = CHKRandomRotationText.Checked
     End Sub
 
@@ -493,7 +493,7 @@ Partial Public Class FRMMain
         bOnEvent = False
     End Sub
 
-    Private Sub CHKRandomBackgroundRotation_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CHKRandomRotationBackground.CheckedChanged
+    Private Sub CHKRandomRotationBackground_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CHKRandomRotationBackground.CheckedChanged
         bRandomBackgroundWinkel = CHKRandomRotationBackground.Checked
     End Sub
 

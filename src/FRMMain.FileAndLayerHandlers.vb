@@ -539,14 +539,14 @@ Partial Public Class FRMMain
     End Sub
     Private Sub CMDEditTextureBitmap_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMDEditTextureBitmap.Click
         Dim pT, PC As vItem
-        Dim ftf As FRMTerrainSelect
+        Dim frmTerrain As FRMTerrainSelect
         Dim bt As clsTerrain
 
         If bOnLoad Then Exit Sub
         'OverLay Bitmap
         If tSelectedHex.Count = 0 Then Exit Sub
 
-        ftf = New FRMTerrainSelect
+        frmTerrain = New FRMTerrainSelect
         ' tEditWithTerrainList is a temporary list for the dialog. It holds every terrain plus a
         ' white "Leave it blank" entry at the top, which is preselected. It is cleared at the end
         ' whatever the dialog result.
@@ -566,13 +566,13 @@ Partial Public Class FRMMain
         tEditWithTerrainList.AddTop(bt.g)
         tEditWithTerrainList.hitItem(bt.g)
 
-        ftf.Init(tEditWithTerrainList)
-        ftf.ShowDialog()
+        frmTerrain.Init(tEditWithTerrainList)
+        frmTerrain.ShowDialog()
 
-        If ftf.DialogResult = Windows.Forms.DialogResult.OK Then
+        If frmTerrain.DialogResult = Windows.Forms.DialogResult.OK Then
 
             DoEvents()
-            Projekt.EditBitmapFromSelectedHex(ftf.bMitHexsides, ftf.bMitRoads, ftf.bMitSecondaryRoads, ftf.bMitCenterdots, ftf.bMitHexgrid)
+            Projekt.EditBitmapFromSelectedHex(frmTerrain.bMitHexsides, frmTerrain.bMitRoads, frmTerrain.bMitSecondaryRoads, frmTerrain.bMitCenterdots, frmTerrain.bMitHexgrid)
 
             Select Case ProgrammOverlayModus
                 Case ProgOverlayModus.UnderlayModus

@@ -8,9 +8,9 @@ Public Class FRMRemember
         Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.Close()
     End Sub
-    Dim hint As clsZint
+    Dim hint As clsHint
 
-    Sub init(ByRef c As clsZint)
+    Sub init(ByRef c As clsHint)
 
         hint = c
         ' The checkbox is offered from the second showing on, since nTimesShown is still 0 on the

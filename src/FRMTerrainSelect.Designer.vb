@@ -27,7 +27,7 @@ Partial Class FRMTerrainSelect
         Me.GroupBox1 = New System.Windows.Forms.GroupBox
         Me.CHKSecondaryRoads = New System.Windows.Forms.CheckBox
         Me.CHKHexgrid = New System.Windows.Forms.CheckBox
-        Me.CHKCenerdots = New System.Windows.Forms.CheckBox
+        Me.CHKCenterdots = New System.Windows.Forms.CheckBox
         Me.CHKRoads = New System.Windows.Forms.CheckBox
         Me.CHKHexsides = New System.Windows.Forms.CheckBox
         Me.Panel = New System.Windows.Forms.Panel
@@ -72,7 +72,7 @@ Partial Class FRMTerrainSelect
         Me.GroupBox1.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.GroupBox1.Controls.Add(Me.CHKSecondaryRoads)
         Me.GroupBox1.Controls.Add(Me.CHKHexgrid)
-        Me.GroupBox1.Controls.Add(Me.CHKCenerdots)
+        Me.GroupBox1.Controls.Add(Me.CHKCenterdots)
         Me.GroupBox1.Controls.Add(Me.CHKRoads)
         Me.GroupBox1.Controls.Add(Me.CHKHexsides)
         Me.GroupBox1.Location = New System.Drawing.Point(4, 389)
@@ -102,15 +102,15 @@ Partial Class FRMTerrainSelect
         Me.CHKHexgrid.Text = "Hexgrid"
         Me.CHKHexgrid.UseVisualStyleBackColor = True
         '
-        'CHKCenerdots
+        'CHKCenterdots
         '
-        Me.CHKCenerdots.AutoSize = True
-        Me.CHKCenerdots.Location = New System.Drawing.Point(127, 24)
-        Me.CHKCenerdots.Name = "CHKCenerdots"
-        Me.CHKCenerdots.Size = New System.Drawing.Size(77, 17)
-        Me.CHKCenerdots.TabIndex = 10
-        Me.CHKCenerdots.Text = "Centredots"
-        Me.CHKCenerdots.UseVisualStyleBackColor = True
+        Me.CHKCenterdots.AutoSize = True
+        Me.CHKCenterdots.Location = New System.Drawing.Point(127, 24)
+        Me.CHKCenterdots.Name = "CHKCenterdots"
+        Me.CHKCenterdots.Size = New System.Drawing.Size(77, 17)
+        Me.CHKCenterdots.TabIndex = 10
+        Me.CHKCenterdots.Text = "Centredots"
+        Me.CHKCenterdots.UseVisualStyleBackColor = True
         '
         'CHKRoads
         '
@@ -208,7 +208,7 @@ Partial Class FRMTerrainSelect
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
     Friend WithEvents CHKHexgrid As System.Windows.Forms.CheckBox
-    Friend WithEvents CHKCenerdots As System.Windows.Forms.CheckBox
+    Friend WithEvents CHKCenterdots As System.Windows.Forms.CheckBox
     Friend WithEvents CHKRoads As System.Windows.Forms.CheckBox
     Friend WithEvents CHKHexsides As System.Windows.Forms.CheckBox
     Friend WithEvents CHKSecondaryRoads As System.Windows.Forms.CheckBox

@@ -8,7 +8,7 @@ Public Class FRMTerrainSelect
     Private l, t As Single
     Private target_left As Single
     Private target_top As Single
-    Private h, w As Single
+    Private b, r As Single
 
     Private BMPWidth, BMPHeight, BMPLeft, BMPTop As Integer
     Private s0, z0, s1, z1 As Long
@@ -40,13 +40,13 @@ Public Class FRMTerrainSelect
         s0 = 99999999
         z0 = 99999999
 
-        ' l, t, s0 and z0 start high so the first hex sets the minimum. w, h, s1 and z1 start at
+        ' l, t, s0 and z0 start high so the first hex sets the minimum. r, b, s1 and z1 start at
         ' zero and become the right and bottom edges, not sizes.
         For Each Hex As clsHex In tSelectedHex
             If l > Hex.RectangleF.Left Then l = Hex.RectangleF.Left
             If t > Hex.RectangleF.Top Then t = Hex.RectangleF.Top
-            If w < Hex.Xobenlinks.X + Hex.RectangleF.Width Then w = Hex.Xobenlinks.X + Hex.RectangleF.Width
-            If h < Hex.XuntenRechts.Y Then h = Hex.XuntenRechts.Y
+            If r < Hex.Xobenlinks.X + Hex.RectangleF.Width Then r = Hex.Xobenlinks.X + Hex.RectangleF.Width
+            If b < Hex.XuntenRechts.Y Then b = Hex.XuntenRechts.Y
             If s0 > Hex.fnr_Spalte Then s0 = Hex.fnr_Spalte
             If z0 > Hex.fnr_Zeile Then z0 = Hex.fnr_Zeile
             If s1 < Hex.fnr_Spalte Then s1 = Hex.fnr_Spalte
@@ -57,8 +57,8 @@ Public Class FRMTerrainSelect
         If ProgrammOverlayModus = ProgOverlayModus.TopLayerModus Then
             l = l - Projekt.Options.opt_HexGridWidth / 2
             t = t - Projekt.Options.opt_HexGridWidth / 2
-            w = w + Projekt.Options.opt_HexGridWidth / 2
-            h = h + Projekt.Options.opt_HexGridWidth / 2
+            r = r + Projekt.Options.opt_HexGridWidth / 2
+            b = b + Projekt.Options.opt_HexGridWidth / 2
         End If
 
         ' The label shows a range only when the selection spans more than one column or row.
@@ -71,8 +71,8 @@ Public Class FRMTerrainSelect
 
         ' CInt rounds the extent before it is scaled, so 100.6 map units at factor 3 give 101 * 3
         ' = 303 pixels, not 301.
-        BMPWidth = CInt(w - l) * BildVergrößerungsFaktor
-        BMPHeight = CInt(h - t) * BildVergrößerungsFaktor
+        BMPWidth = CInt(r - l) * BildVergrößerungsFaktor
+        BMPHeight = CInt(b - t) * BildVergrößerungsFaktor
         ' Past 4000 pixels on either side the selection is emptied and the preview keeps its old
         ' size, so there is nothing left to paint.
         If BMPWidth > 4000 Or BMPHeight > 4000 Then
@@ -142,8 +142,8 @@ Public Class FRMTerrainSelect
         Bild1.Invalidate()
 
     End Sub
-    Private Sub CHKCenerdots_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CHKCenerdots.CheckedChanged
-        bMitCenterdots = CHKCenerdots.Checked
+    Private Sub CHKCenerdots_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CHKCenterdots.CheckedChanged
+        bMitCenterdots = CHKCenterdots.Checked
         Bild1.Invalidate()
 
     End Sub

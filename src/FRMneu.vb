@@ -108,8 +108,8 @@ Public Class FRMneu
 
   Dim sMB As String
 
-  Dim Size_mm As Double
-  Dim Size_inch As Double
+  Dim Width_mm As Double
+  Dim Height_mm As Double
 
   Dim hex_size_mm As Double
 
@@ -145,10 +145,10 @@ Public Class FRMneu
   nZeilen = NUD_Zeilen.Value
 
   FeldGrößeInPunktBerechnen(MaxFeldBreite, MaxFeldHöhe)
-  ' 0.35277... is 25.4/72, points to millimetres; Size_inch holds the height in the same
-  ' millimetres, and the labels below divide both by 10 for cm and by 25.4 for inches.
-  Size_mm = MaxFeldBreite * 0.35277777777777775
-  Size_inch = MaxFeldHöhe * 0.35277777777777775
+  ' 0.35277... is 25.4/72, points to millimetres; Width_mm and Height_mm are the map's width
+  ' and height, and the labels below divide both by 10 for cm and by 25.4 for inches.
+  Width_mm = MaxFeldBreite * 0.35277777777777775
+  Height_mm = MaxFeldHöhe * 0.35277777777777775
 
   checked = checkSize(4, MaxFeldBreite, MaxFeldHöhe, sMB)
   LBLSize.Text = sMB
@@ -170,8 +170,8 @@ Public Class FRMneu
   "Maximum Mapsize cm  : " & Format(((MaximumMapsize / MAXZoom * 0.35277777777777775) / 10), "n") & " cm x " & Format(((MaximumMapsize / MAXZoom * 0.35277777777777775) / 10), "n") & " cm " & vbCrLf & _
       "Maximum Mapsize inch:  " & Format(((MaximumMapsize / MAXZoom * 0.35277777777777775) / 25.4), "n") & " inch x " & Format(((MaximumMapsize / MAXZoom * 0.35277777777777775) / 25.4), "n") & " inch "
 
-  LBLMapSizeInMM.Text = "Mapsize: " & Format((Size_mm / 10), "n") & " cm x " & Format((Size_inch / 10), "n") & " cm"
-  LBLMapSizeInINCH.Text = "Mapsize: " & Format((Size_mm / 25.4), "n") & " inch x " & Format((Size_inch / 25.4), "n") & " inch"
+  LBLMapSizeInMM.Text = "Mapsize: " & Format((Width_mm / 10), "n") & " cm x " & Format((Height_mm / 10), "n") & " cm"
+  LBLMapSizeInINCH.Text = "Mapsize: " & Format((Width_mm / 25.4), "n") & " inch x " & Format((Height_mm / 25.4), "n") & " inch"
 
  End Sub
 
@@ -208,11 +208,11 @@ Public Class FRMneu
   makeTestEcken(fHexSize)
   Dim i, j, MoegWidth, MoegHeight As Integer
   Dim loopx As Single = testX_RandBreite + testfRandBreite / 2
-  Dim hbreite As Single = TestHexecken.obenrechts.X
+  Dim spalten_schritt As Single = TestHexecken.obenrechts.X
   Dim y_plus As Single = TestHexecken.mitterechts.Y
   Dim loopy As Single = y_plus
-  Dim hbreite_2 As Single = TestHexecken.untenRechts.Y
-  Dim hbreite_3 As Single = TestHexecken.untenlinks.Y
+  Dim y_versetzt As Single = TestHexecken.untenRechts.Y
+  Dim zeilen_schritt As Single = TestHexecken.untenlinks.Y
 
   ' Walks every hex and keeps the largest right edge and bottom edge, so xIn and yIn end as the
   ' map extent.
@@ -224,7 +224,7 @@ Public Class FRMneu
       If yIn < loopy + TestHexecken.untenRechts.Y - TestHexecken.mitterechts.Y Then
         yIn = loopy + TestHexecken.untenRechts.Y - TestHexecken.mitterechts.Y
       End If
-      loopy += hbreite_3
+      loopy += zeilen_schritt
     Next
 
     ' Columns are staggered: the next column starts half a hex height (b or 2b) down, and each row
@@ -232,10 +232,10 @@ Public Class FRMneu
     If 0 <> i Mod 2 Then ' Ungerade
       loopy = y_plus
     Else ' Gerade
-      loopy = hbreite_2
+      loopy = y_versetzt
     End If
     ' Columns advance by 3*X, so neighbouring hexes interlock.
-    loopx += hbreite
+    loopx += spalten_schritt
   Next
 
   xIn += testfHalbeRandBreite - testX_RandBreite

@@ -110,11 +110,11 @@ Partial Module Functions
         sProgrammVersion = CStr(My.Application.Info.Version.Major) & "." & CStr(My.Application.Info.Version.Minor)
 
         ' The folder of the assembly that holds this module.
-        Dim strCurrentDirectory = System.Reflection.Assembly.GetExecutingAssembly().Location
-        sPfad = System.IO.Path.GetDirectoryName(strCurrentDirectory)
+        Dim sAssemblyDatei = System.Reflection.Assembly.GetExecutingAssembly().Location
+        sPfad = System.IO.Path.GetDirectoryName(sAssemblyDatei)
         ' Without the separator: "C:" on Windows; "" under Mono, where ChDrive("") does nothing
         ' and ChDrive("/") throws.
-        sDrive = System.IO.Path.GetPathRoot(strCurrentDirectory).TrimEnd(System.IO.Path.DirectorySeparatorChar)
+        sDrive = System.IO.Path.GetPathRoot(sAssemblyDatei).TrimEnd(System.IO.Path.DirectorySeparatorChar)
 
         sAppName = System.Reflection.Assembly.GetExecutingAssembly.FullName
 

@@ -134,7 +134,7 @@ Module Functions
     ''' Whole-number division that truncates toward zero: 17 and 5 give 3, -17 and 5 give -3.
     ''' small = 0 throws DivideByZeroException in Mod.
     ''' </summary>
-    Function stuTzen(ByRef big As Integer, ByVal small As Integer) As Integer
+    Function stutzen(ByRef big As Integer, ByVal small As Integer) As Integer
         'Abrunden von big nach small
         Dim x As Single
         x = big - big Mod small
@@ -145,7 +145,7 @@ Module Functions
     ''' <summary>
     ''' Same with a fractional divisor: 7 and 2.5 give 2.
     ''' </summary>
-    Function stuTzen(ByRef big As Integer, ByVal small As Double) As Integer
+    Function stutzen(ByRef big As Integer, ByVal small As Double) As Integer
         Dim x As Double
         x = big - big Mod small
         Return (x / small)
@@ -262,8 +262,8 @@ Module Functions
         Return ColorTranslator.FromWin32(Int((2147483647 * Rnd()) + 1))
     End Function
 
-    Public Function ColorFromRGB(ByVal Rot As Integer, ByVal Gelb As Integer, ByVal Blau As Integer) As Color
-        Return ColorTranslator.FromWin32(RGB(Rot, Gelb, Blau))
+    Public Function ColorFromRGB(ByVal Rot As Integer, ByVal Grün As Integer, ByVal Blau As Integer) As Color
+        Return ColorTranslator.FromWin32(RGB(Rot, Grün, Blau))
     End Function
 
     Public Function ColorFromInt(ByVal nColor As Integer) As Color

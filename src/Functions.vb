@@ -253,9 +253,9 @@ Partial Module Functions
         Dim info As New System.IO.DirectoryInfo(folderName)
         Return info.Exists
     End Function
-    Public Function CopyFile(ByVal sNameSoureFile As String, ByVal sNameTargetPath As String) As Boolean
-        Dim info As New System.IO.FileInfo(sNameSoureFile)
-        If FileExists(sNameSoureFile) = False Then
+    Public Function CopyFile(ByVal sNameSourceFile As String, ByVal sNameTargetPath As String) As Boolean
+        Dim info As New System.IO.FileInfo(sNameSourceFile)
+        If FileExists(sNameSourceFile) = False Then
             Return False
         End If
 

@@ -70,7 +70,7 @@ Module [Global]
 
     Public Hintergrund As Bitmap
     Public HintergrundRectF As RectangleF
-    Public clearTerrrainColor As Color
+    Public clearTerrainColor As Color
 
     Public DrawCount As Integer
 
@@ -127,7 +127,7 @@ Module [Global]
     Public HighLightDisabledGrayBrush As New SolidBrush(Color.FromArgb(100, 100, 100, 100))
     Public HighLightSelectedRedBrush As New SolidBrush(Color.LightCoral)
     Public HighLightRedPen As New Pen(Color.LightCoral, 1.7!)
-    Public HighLightLightCoralPen As New Pen(Color.FromArgb(80, Color.DarkRed.R, Color.DarkRed.G, Color.DarkRed.B), 1.7!)
+    Public HighLightDarkRedPen As New Pen(Color.FromArgb(80, Color.DarkRed.R, Color.DarkRed.G, Color.DarkRed.B), 1.7!)
 
     Public EditPolyHex(7) As clsHex
     Public nEditPolyHex(7) As Integer

@@ -6,7 +6,7 @@ Module Help
     Public bOnHelp As Boolean = True
     Public HelpTXT As TextBox
 
-    Public aHintList As New List(Of clsZint)
+    Public aHintList As New List(Of clsHint)
     Public bhelpOk As Boolean = False
 
     ''' <summary>
@@ -77,11 +77,11 @@ Module Help
     Public Sub showHint(ByVal hintNumber As Integer)
 
         If bhelpOk = False Then Exit Sub
-        Dim zint As clsZint = getHint(hintNumber)
-        If zint Is Nothing Then Exit Sub
-        If zint.nNotAgain <> 0 Then Exit Sub
+        Dim hint As clsHint = getHint(hintNumber)
+        If hint Is Nothing Then Exit Sub
+        If hint.nNotAgain <> 0 Then Exit Sub
         Dim frm As New FRMRemember
-        frm.init(zint)
+        frm.init(hint)
         frm.ShowDialog()
         frm.Dispose()
         SaveSettings()
@@ -93,17 +93,17 @@ Module Help
     Function GetHintText(ByVal nHintNumber As Integer) As String
 
         If bhelpOk = False Then Return Nothing
-        For Each zint As clsZint In aHintList
-            If zint.nHintNumber = nHintNumber Then Return zint.sHint
+        For Each hint As clsHint In aHintList
+            If hint.nHintNumber = nHintNumber Then Return hint.sHint
         Next
         Return ""
 
     End Function
-    Function getHint(ByVal nHintNumber As Integer) As clsZint
+    Function getHint(ByVal nHintNumber As Integer) As clsHint
 
         If bhelpOk = False Then Return Nothing
-        For Each zint As clsZint In aHintList
-            If zint.nHintNumber = nHintNumber Then Return zint
+        For Each hint As clsHint In aHintList
+            If hint.nHintNumber = nHintNumber Then Return hint
         Next
         Return Nothing
 
@@ -114,7 +114,7 @@ Module Help
         Dim myStreamReader As System.IO.StreamReader
         Dim s As String
         Dim nzaehl As Integer
-        Dim hint As clsZint
+        Dim hint As clsHint
 
         If bhelpOk = False Then Exit Sub
         sFileName = "settings.bin"
@@ -132,7 +132,7 @@ Module Help
                 ' "1,0,0;2,3,1;" gives UBound 2, so entries 0 and 1 apply. Hints without an entry
                 ' keep zero counters.
                 If nzaehl < UBound(sSet) Then
-                    hint.getText(sSet(nzaehl))
+                    hint.loadText(sSet(nzaehl))
                 End If
                 nzaehl = nzaehl + 1
             Next
@@ -142,7 +142,7 @@ Module Help
 
         Dim sFileName As String
         Dim myStreamWriter As System.IO.StreamWriter
-        Dim hint As clsZint
+        Dim hint As clsHint
         Dim s As String
         ChangeToProgrammDrivePfad()
         If bhelpOk = False Then Exit Sub
@@ -160,7 +160,7 @@ Module Help
     Public Sub LoadHints()
         Dim sFileName As String
         Dim myStreamReader As System.IO.StreamReader
-        Dim hint As clsZint
+        Dim hint As clsHint
         Dim enthalten As String()
         Dim anzahl As Integer
         Dim zaehl As Integer
@@ -185,7 +185,7 @@ Module Help
             End If
             For zaehl = 1 To anzahl - 1 Step 2
                 nHintNumber = nHintNumber + 1
-                hint = New clsZint(enthalten(zaehl), enthalten(zaehl + 1), nHintNumber)
+                hint = New clsHint(enthalten(zaehl), enthalten(zaehl + 1), nHintNumber)
                 aHintList.Add(hint)
             Next
             ' bhelpOk must be True before LoadSettings, which returns early otherwise.
@@ -197,7 +197,7 @@ Module Help
 
 End Module
 
-Public Class clsZint
+Public Class clsHint
 
     Public sName As String
     Public sHint As String
@@ -221,7 +221,7 @@ Public Class clsZint
     ''' Needs at least three comma-separated fields. The first is ignored and non-numeric fields
     ''' read as 0.
     ''' </summary>
-    Sub getText(ByVal s As String)
+    Sub loadText(ByVal s As String)
 
         Dim ss As String()
         ss = Split(s, ",")

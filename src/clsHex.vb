@@ -608,61 +608,61 @@ Partial Public Class clsHex
         m_XuntenRechts = New PointF(m_RectangleF.Right, m_RectangleF.Bottom)
     End Sub
     'Find Kreutzungspunkt
-    Public Function KreutzungsPunkt(ByRef ter As clsStreet) As PointF
+    Public Function KreutzungsPunkt(ByRef stra As clsStreet) As PointF
 
         ' Own lines start at this hex, so their first point is the crossing. Slot 2 is tried
-        ' before 1 and 0, and the first line carrying ter wins. The comparison is by reference.
+        ' before 1 and 0, and the first line carrying stra wins. The comparison is by reference.
         If Not m_StreetLines(2) Is Nothing Then
-            If m_StreetLines(2).oStreet Is ter Then Return m_StreetLines(2).pFirstPoint
+            If m_StreetLines(2).oStreet Is stra Then Return m_StreetLines(2).pFirstPoint
         End If
         If Not m_StreetLines(1) Is Nothing Then
-            If m_StreetLines(1).oStreet Is ter Then Return m_StreetLines(1).pFirstPoint
+            If m_StreetLines(1).oStreet Is stra Then Return m_StreetLines(1).pFirstPoint
         End If
         If Not m_StreetLines(0) Is Nothing Then
-            If m_StreetLines(0).oStreet Is ter Then Return m_StreetLines(0).pFirstPoint
+            If m_StreetLines(0).oStreet Is stra Then Return m_StreetLines(0).pFirstPoint
         End If
 
         ' Lines that end at this hex belong to the northern neighbours: NWp's SO line, Np's S line
         ' and NOp's SW line. For these the last point is used.
         If Not m_NWp.m_StreetLines(2) Is Nothing Then
-            If m_NWp.m_StreetLines(2).oStreet Is ter Then Return m_NWp.m_StreetLines(2).pLastPoint
+            If m_NWp.m_StreetLines(2).oStreet Is stra Then Return m_NWp.m_StreetLines(2).pLastPoint
         End If
 
         If Not m_Np.m_StreetLines(1) Is Nothing Then
-            If m_Np.m_StreetLines(1).oStreet Is ter Then Return m_Np.m_StreetLines(1).pLastPoint
+            If m_Np.m_StreetLines(1).oStreet Is stra Then Return m_Np.m_StreetLines(1).pLastPoint
         End If
 
         If Not m_NOp.m_StreetLines(0) Is Nothing Then
-            If m_NOp.m_StreetLines(0).oStreet Is ter Then Return m_NOp.m_StreetLines(0).pLastPoint
+            If m_NOp.m_StreetLines(0).oStreet Is stra Then Return m_NOp.m_StreetLines(0).pLastPoint
         End If
-        ' If no line carries ter yet, a new line starts at the hex centre.
+        ' If no line carries stra yet, a new line starts at the hex centre.
         Return m_Mitte
 
     End Function
     'Find Kreutzungspunkt2
-    Public Function Kreutzungs2Punkt(ByRef ter As clsStreet) As PointF
+    Public Function Kreutzungs2Punkt(ByRef stra As clsStreet) As PointF
 
         ' This is the same search on the second road layer. First-layer lines are never consulted.
         If Not m_Street2Lines(2) Is Nothing Then
-            If m_Street2Lines(2).oStreet Is ter Then Return m_Street2Lines(2).pFirstPoint
+            If m_Street2Lines(2).oStreet Is stra Then Return m_Street2Lines(2).pFirstPoint
         End If
         If Not m_Street2Lines(1) Is Nothing Then
-            If m_Street2Lines(1).oStreet Is ter Then Return m_Street2Lines(1).pFirstPoint
+            If m_Street2Lines(1).oStreet Is stra Then Return m_Street2Lines(1).pFirstPoint
         End If
         If Not m_Street2Lines(0) Is Nothing Then
-            If m_Street2Lines(0).oStreet Is ter Then Return m_Street2Lines(0).pFirstPoint
+            If m_Street2Lines(0).oStreet Is stra Then Return m_Street2Lines(0).pFirstPoint
         End If
 
         If Not m_NWp.m_Street2Lines(2) Is Nothing Then
-            If m_NWp.m_Street2Lines(2).oStreet Is ter Then Return m_NWp.m_Street2Lines(2).pLastPoint
+            If m_NWp.m_Street2Lines(2).oStreet Is stra Then Return m_NWp.m_Street2Lines(2).pLastPoint
         End If
 
         If Not m_Np.m_Street2Lines(1) Is Nothing Then
-            If m_Np.m_Street2Lines(1).oStreet Is ter Then Return m_Np.m_Street2Lines(1).pLastPoint
+            If m_Np.m_Street2Lines(1).oStreet Is stra Then Return m_Np.m_Street2Lines(1).pLastPoint
         End If
 
         If Not m_NOp.m_Street2Lines(0) Is Nothing Then
-            If m_NOp.m_Street2Lines(0).oStreet Is ter Then Return m_NOp.m_Street2Lines(0).pLastPoint
+            If m_NOp.m_Street2Lines(0).oStreet Is stra Then Return m_NOp.m_Street2Lines(0).pLastPoint
         End If
         Return m_Mitte
 
@@ -834,15 +834,15 @@ Partial Public Class clsHex
         ShiftPoint.Y = 0
         ' Local Variables ********************************************************
 
-        Dim Mitte As RichtungShift
+        Dim Richtung As RichtungShift
 
         Dim Öl As TerEqui      'Öl = Ober links
         Dim Ur As TerEqui      'Ur = Untereechts
-        Dim Ùl As TerEqui      'Ul = Unter links
+        Dim Ül As TerEqui      'Ül = Unter links
         Dim U As TerEqui      'U = URND
         Dim O As TerEqui      'O = ORND
 
-        ' O, U, Ùl, Ur and Öl compare this hex's nOrder with the NW, SW, S, SO and NO neighbours,
+        ' O, U, Ül, Ur and Öl compare this hex's nOrder with the NW, SW, S, SO and NO neighbours,
         ' in that order. The pair of values at each end of a line picks the shift direction for
         ' that end.
         If Me.Terrain.nOrder <> m_NWp.Terrain.nOrder Then
@@ -857,7 +857,7 @@ Partial Public Class clsHex
         End If
 
         If Me.Terrain.nOrder <> m_Sp.Terrain.nOrder Then
-            Ùl = CType(CInt(Me.Terrain.nOrder < m_Sp.Terrain.nOrder) + 2, TerEqui)
+            Ül = CType(CInt(Me.Terrain.nOrder < m_Sp.Terrain.nOrder) + 2, TerEqui)
         End If
 
         If Me.Terrain.nOrder <> m_SOp.Terrain.nOrder Then
@@ -870,10 +870,10 @@ Partial Public Class clsHex
         End If
 
         '*************************************************************************
-        Mitte = RichtungShift.ohneRichtung
+        Richtung = RichtungShift.ohneRichtung
         ' Start point. It is only jittered when neither of the other two sides meeting at that
         ' corner carries the same HexSide. Where the feature continues, the shared point stays
-        ' fixed so the joined lines keep meeting. Pairs not listed leave Mitte at ohneRichtung.
+        ' fixed so the joined lines keep meeting. Pairs not listed leave Richtung at ohneRichtung.
         Select Case LineType
             Case eLineType.links
 
@@ -882,19 +882,19 @@ Partial Public Class clsHex
                 If m_NWp.S_HexSide IsNot HexSide And NW_HexSide IsNot HexSide Then
 
 
-                    If O = TerEqui.kleiner And U = TerEqui.kleiner Then Mitte = RichtungShift.O
-                    If O = TerEqui.größer And U = TerEqui.gleiches Then Mitte = RichtungShift.NW
+                    If O = TerEqui.kleiner And U = TerEqui.kleiner Then Richtung = RichtungShift.O
+                    If O = TerEqui.größer And U = TerEqui.gleiches Then Richtung = RichtungShift.NW
 
-                    If O = TerEqui.gleiches And U = TerEqui.größer Then Mitte = RichtungShift.SW
+                    If O = TerEqui.gleiches And U = TerEqui.größer Then Richtung = RichtungShift.SW
 
-                    If O = TerEqui.kleiner And U = TerEqui.gleiches Then Mitte = RichtungShift.SO
+                    If O = TerEqui.kleiner And U = TerEqui.gleiches Then Richtung = RichtungShift.SO
 
-                    If O = TerEqui.größer And U = TerEqui.größer Then Mitte = RichtungShift.W
+                    If O = TerEqui.größer And U = TerEqui.größer Then Richtung = RichtungShift.W
 
-                    If O = TerEqui.gleiches And U = TerEqui.kleiner Then Mitte = RichtungShift.NO
+                    If O = TerEqui.gleiches And U = TerEqui.kleiner Then Richtung = RichtungShift.NO
 
                     'Randomisierung nach links auslösen
-                    m_HexsideLines(LineType).RandomWalkHexSide(HexSide, ePunktType._start, Mitte)
+                    m_HexsideLines(LineType).RandomWalkHexSide(HexSide, ePunktType._start, Richtung)
 
                 End If
 
@@ -904,20 +904,20 @@ Partial Public Class clsHex
                 If Not SW_HexSide Is HexSide And Not m_SWp.SO_HexSide Is HexSide Then
 
 
-                    If U = TerEqui.kleiner And Ùl = TerEqui.kleiner Then Mitte = RichtungShift.NO
+                    If U = TerEqui.kleiner And Ül = TerEqui.kleiner Then Richtung = RichtungShift.NO
 
-                    If U = TerEqui.größer And Ùl = TerEqui.gleiches Then Mitte = RichtungShift.W
+                    If U = TerEqui.größer And Ül = TerEqui.gleiches Then Richtung = RichtungShift.W
 
-                    If U = TerEqui.gleiches And Ùl = TerEqui.größer Then Mitte = RichtungShift.SO
+                    If U = TerEqui.gleiches And Ül = TerEqui.größer Then Richtung = RichtungShift.SO
 
-                    If U = TerEqui.größer And Ùl = TerEqui.größer Then Mitte = RichtungShift.SW
+                    If U = TerEqui.größer And Ül = TerEqui.größer Then Richtung = RichtungShift.SW
 
-                    If U = TerEqui.gleiches And Ùl = TerEqui.kleiner Then Mitte = RichtungShift.NW
+                    If U = TerEqui.gleiches And Ül = TerEqui.kleiner Then Richtung = RichtungShift.NW
 
-                    If U = TerEqui.kleiner And Ùl = TerEqui.gleiches Then Mitte = RichtungShift.O
+                    If U = TerEqui.kleiner And Ül = TerEqui.gleiches Then Richtung = RichtungShift.O
 
 
-                    m_HexsideLines(LineType).RandomWalkHexSide(HexSide, ePunktType._start, Mitte)
+                    m_HexsideLines(LineType).RandomWalkHexSide(HexSide, ePunktType._start, Richtung)
 
                 End If
 
@@ -927,27 +927,27 @@ Partial Public Class clsHex
                 If Not S_HexSide Is HexSide And Not m_SOp.SW_HexSide Is HexSide Then
 
 
-                    If Ùl = TerEqui.kleiner And Ur = TerEqui.kleiner Then Mitte = RichtungShift.NW
+                    If Ül = TerEqui.kleiner And Ur = TerEqui.kleiner Then Richtung = RichtungShift.NW
 
-                    If Ùl = TerEqui.gleiches And Ur = TerEqui.größer Then Mitte = RichtungShift.O
+                    If Ül = TerEqui.gleiches And Ur = TerEqui.größer Then Richtung = RichtungShift.O
 
-                    If Ùl = TerEqui.größer And Ur = TerEqui.gleiches Then Mitte = RichtungShift.SW
+                    If Ül = TerEqui.größer And Ur = TerEqui.gleiches Then Richtung = RichtungShift.SW
 
-                    If Ùl = TerEqui.größer And Ur = TerEqui.größer Then Mitte = RichtungShift.SO
+                    If Ül = TerEqui.größer And Ur = TerEqui.größer Then Richtung = RichtungShift.SO
 
-                    If Ùl = TerEqui.gleiches And Ur = TerEqui.kleiner Then Mitte = RichtungShift.W
+                    If Ül = TerEqui.gleiches And Ur = TerEqui.kleiner Then Richtung = RichtungShift.W
 
-                    If Ùl = TerEqui.kleiner And Ur = TerEqui.gleiches Then Mitte = RichtungShift.NO
+                    If Ül = TerEqui.kleiner And Ur = TerEqui.gleiches Then Richtung = RichtungShift.NO
 
 
-                    m_HexsideLines(LineType).RandomWalkHexSide(HexSide, ePunktType._start, Mitte)
+                    m_HexsideLines(LineType).RandomWalkHexSide(HexSide, ePunktType._start, Richtung)
 
                 End If
 
         End Select
         '*************************************************************************
         ' End Richtung von start
-        Mitte = RichtungShift.ohneRichtung
+        Richtung = RichtungShift.ohneRichtung
         ' End point. The same rule applies at the line's other corner: corner 4 for links, 3 for
         ' mitte and 2 for rechts.
         Select Case LineType
@@ -956,20 +956,20 @@ Partial Public Class clsHex
 
                 If Not S_HexSide Is HexSide And Not m_SWp.SO_HexSide Is HexSide Then
 
-                    If U = TerEqui.kleiner And Ùl = TerEqui.kleiner Then Mitte = RichtungShift.NO
+                    If U = TerEqui.kleiner And Ül = TerEqui.kleiner Then Richtung = RichtungShift.NO
 
-                    If U = TerEqui.größer And Ùl = TerEqui.gleiches Then Mitte = RichtungShift.W
+                    If U = TerEqui.größer And Ül = TerEqui.gleiches Then Richtung = RichtungShift.W
 
-                    If U = TerEqui.gleiches And Ùl = TerEqui.größer Then Mitte = RichtungShift.SO
+                    If U = TerEqui.gleiches And Ül = TerEqui.größer Then Richtung = RichtungShift.SO
 
-                    If U = TerEqui.größer And Ùl = TerEqui.größer Then Mitte = RichtungShift.SW
+                    If U = TerEqui.größer And Ül = TerEqui.größer Then Richtung = RichtungShift.SW
 
-                    If U = TerEqui.gleiches And Ùl = TerEqui.kleiner Then Mitte = RichtungShift.NW
+                    If U = TerEqui.gleiches And Ül = TerEqui.kleiner Then Richtung = RichtungShift.NW
 
-                    If U = TerEqui.kleiner And Ùl = TerEqui.gleiches Then Mitte = RichtungShift.O
+                    If U = TerEqui.kleiner And Ül = TerEqui.gleiches Then Richtung = RichtungShift.O
 
 
-                    m_HexsideLines(LineType).RandomWalkHexSide(HexSide, ePunktType._end, Mitte)
+                    m_HexsideLines(LineType).RandomWalkHexSide(HexSide, ePunktType._end, Richtung)
 
                 End If
 
@@ -979,20 +979,20 @@ Partial Public Class clsHex
                 If Not SO_HexSide Is HexSide And Not m_SOp.SW_HexSide Is HexSide Then
 
 
-                    If Ùl = TerEqui.kleiner And Ur = TerEqui.kleiner Then Mitte = RichtungShift.NW
+                    If Ül = TerEqui.kleiner And Ur = TerEqui.kleiner Then Richtung = RichtungShift.NW
 
-                    If Ùl = TerEqui.gleiches And Ur = TerEqui.größer Then Mitte = RichtungShift.O
+                    If Ül = TerEqui.gleiches And Ur = TerEqui.größer Then Richtung = RichtungShift.O
 
-                    If Ùl = TerEqui.größer And Ur = TerEqui.gleiches Then Mitte = RichtungShift.SW
+                    If Ül = TerEqui.größer And Ur = TerEqui.gleiches Then Richtung = RichtungShift.SW
 
-                    If Ùl = TerEqui.größer And Ur = TerEqui.größer Then Mitte = RichtungShift.SO
+                    If Ül = TerEqui.größer And Ur = TerEqui.größer Then Richtung = RichtungShift.SO
 
-                    If Ùl = TerEqui.gleiches And Ur = TerEqui.kleiner Then Mitte = RichtungShift.W
+                    If Ül = TerEqui.gleiches And Ur = TerEqui.kleiner Then Richtung = RichtungShift.W
 
-                    If Ùl = TerEqui.kleiner And Ur = TerEqui.gleiches Then Mitte = RichtungShift.NO
+                    If Ül = TerEqui.kleiner And Ur = TerEqui.gleiches Then Richtung = RichtungShift.NO
 
 
-                    m_HexsideLines(LineType).RandomWalkHexSide(HexSide, ePunktType._end, Mitte)
+                    m_HexsideLines(LineType).RandomWalkHexSide(HexSide, ePunktType._end, Richtung)
 
                 End If
 
@@ -1001,19 +1001,19 @@ Partial Public Class clsHex
 
                 If Not NO_HexSide Is HexSide And Not m_SOp.N_HexSide Is HexSide Then
 
-                    If Öl = TerEqui.größer And Ur = TerEqui.gleiches Then Mitte = RichtungShift.NO
+                    If Öl = TerEqui.größer And Ur = TerEqui.gleiches Then Richtung = RichtungShift.NO
 
-                    If Öl = TerEqui.kleiner And Ur = TerEqui.kleiner Then Mitte = RichtungShift.W
+                    If Öl = TerEqui.kleiner And Ur = TerEqui.kleiner Then Richtung = RichtungShift.W
 
-                    If Öl = TerEqui.gleiches And Ur = TerEqui.größer Then Mitte = RichtungShift.SO
+                    If Öl = TerEqui.gleiches And Ur = TerEqui.größer Then Richtung = RichtungShift.SO
 
-                    If Öl = TerEqui.größer And Ur = TerEqui.größer Then Mitte = RichtungShift.O
+                    If Öl = TerEqui.größer And Ur = TerEqui.größer Then Richtung = RichtungShift.O
 
-                    If Öl = TerEqui.gleiches And Ur = TerEqui.kleiner Then Mitte = RichtungShift.NW
+                    If Öl = TerEqui.gleiches And Ur = TerEqui.kleiner Then Richtung = RichtungShift.NW
 
-                    If Öl = TerEqui.kleiner And Ur = TerEqui.gleiches Then Mitte = RichtungShift.SW
+                    If Öl = TerEqui.kleiner And Ur = TerEqui.gleiches Then Richtung = RichtungShift.SW
 
-                    m_HexsideLines(LineType).RandomWalkHexSide(HexSide, ePunktType._end, Mitte)
+                    m_HexsideLines(LineType).RandomWalkHexSide(HexSide, ePunktType._end, Richtung)
 
                 End If
         End Select
@@ -1025,8 +1025,8 @@ Partial Public Class clsHex
         m_HexsideLines(LineType).makeStraitLine()
 
         ' Komplette Randomisierung
-        Mitte = RichtungShift.ohneRichtung
-        m_HexsideLines(LineType).RandomWalkHexSide(HexSide, ePunktType._ohne, Mitte)
+        Richtung = RichtungShift.ohneRichtung
+        m_HexsideLines(LineType).RandomWalkHexSide(HexSide, ePunktType._ohne, Richtung)
 
 
         Return

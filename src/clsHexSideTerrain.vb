@@ -41,7 +41,7 @@ Imports System.Runtime.Serialization
 
 
     <System.Runtime.Serialization.OnSerialized()> _
-    Private Sub BevoreSerializing(ByVal context As System.Runtime.Serialization.StreamingContext)
+    Private Sub AfterSerializing(ByVal context As System.Runtime.Serialization.StreamingContext)
     End Sub
 
 

@@ -21,7 +21,7 @@ Imports System.Runtime.Serialization
   ''' <summary>
   ''' OnSerialized runs after serializing, not before.
   ''' </summary>
-  <OnSerialized()> Private Sub BevoreSerializing(ByVal context As StreamingContext)
+  <OnSerialized()> Private Sub AfterSerializing(ByVal context As StreamingContext)
 
   End Sub
 

@@ -202,7 +202,7 @@ Imports System.Drawing.Imaging
     If m_Winkel <> 0 Then gr.RotateTransform(CSng(m_Winkel))
     If m_Percent <> 100 Then gr.ScaleTransform(m_fPercent, m_fPercent)
 
-    gr.DrawRectangle(HighLightLightCoralPen, (-m_rect.Width / 2), -(m_rect.Height / 2), m_rect.Width, m_rect.Height)
+    gr.DrawRectangle(HighLightDarkRedPen, (-m_rect.Width / 2), -(m_rect.Height / 2), m_rect.Width, m_rect.Height)
     gr.Restore(grStateNow)
   End Sub
 

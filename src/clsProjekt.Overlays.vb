@@ -131,15 +131,15 @@ Partial Public Class clsProjekt
         Dim art As ePictureOverlayArt = PictureListe(liste, layer)
         Dim nFaktor As Integer = Options.opt_BildVergrößerungsFaktor
 
-        ' Box and name as FRMTerrainSelect.init finds them: l, t left and top, w, h right and
+        ' Box and name as FRMTerrainSelect.init finds them: l, t left and top, r, b right and
         ' bottom edges, s0..z1 the first and last column and row.
-        Dim l As Single = 100000000, t As Single = 100000000, w As Single = 0, h As Single = 0
+        Dim l As Single = 100000000, t As Single = 100000000, r As Single = 0, b As Single = 0
         Dim s0 As Integer = 99999999, z0 As Integer = 99999999, s1 As Integer = 0, z1 As Integer = 0
         For Each hex As clsHex In tSelectedHex
             l = Math.Min(l, hex.RectangleF.Left)
             t = Math.Min(t, hex.RectangleF.Top)
-            w = Math.Max(w, hex.Xobenlinks.X + hex.RectangleF.Width)
-            h = Math.Max(h, hex.XuntenRechts.Y)
+            r = Math.Max(r, hex.Xobenlinks.X + hex.RectangleF.Width)
+            b = Math.Max(b, hex.XuntenRechts.Y)
             s0 = Math.Min(s0, hex.fnr_Spalte)
             z0 = Math.Min(z0, hex.fnr_Zeile)
             s1 = Math.Max(s1, hex.fnr_Spalte)
@@ -148,14 +148,14 @@ Partial Public Class clsProjekt
         If ProgrammOverlayModus = ProgOverlayModus.TopLayerModus Then
             l -= Options.opt_HexGridWidth / 2
             t -= Options.opt_HexGridWidth / 2
-            w += Options.opt_HexGridWidth / 2
-            h += Options.opt_HexGridWidth / 2
+            r += Options.opt_HexGridWidth / 2
+            b += Options.opt_HexGridWidth / 2
         End If
         Dim sPicName As String = "Hex " & m_HexFeld(s0, z0).sName
         If s1 <> s0 Or z1 <> z0 Then sPicName &= " - " & m_HexFeld(s1, z1).sName
 
         ' The same drawing as the preview's Bild1_Paint.
-        Dim bmp As New Bitmap(CInt(w - l) * nFaktor, CInt(h - t) * nFaktor)
+        Dim bmp As New Bitmap(CInt(r - l) * nFaktor, CInt(b - t) * nFaktor)
         Dim g As Graphics = Graphics.FromImage(bmp)
         g.Clear(Options.opt_PictureChangeColor)
         g.ScaleTransform(nFaktor, nFaktor)

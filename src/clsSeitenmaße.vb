@@ -476,7 +476,7 @@
     Public Sub InitRegisterPDF(ByVal seitenBreite As Single, ByVal SeitenHöhe As Single, Optional ByVal RegisterBreite As Single = 0)
         ' Each tab is one 26th of the page height, 297 / 26 ≈ 11.42 for A4. Here y is advanced
         ' before it is stored, so tab i gets Y = i × tab height, from 11.42 up to 297.
-        Dim sub_HöheRegisterItem As Single = SeitenHöhe / 26
+        Dim fHöheRegisterItem As Single = SeitenHöhe / 26
         Dim y As Single
 
         ' 0 means the width from RegisterBreite is used, which is 10 by default.
@@ -484,16 +484,16 @@
 
         y = 0.0
         For i As Integer = 1 To 26
-            y += sub_HöheRegisterItem
-            aRegister(i).Height = sub_HöheRegisterItem
+            y += fHöheRegisterItem
+            aRegister(i).Height = fHöheRegisterItem
             aRegister(i).Width = RegisterBreite
             aRegister(i).Y = y
             aRegister(i).X = 0
         Next i
         y = 0.0
         For i As Integer = 1 + 26 To 52
-            y += sub_HöheRegisterItem
-            aRegister(i).Height = sub_HöheRegisterItem
+            y += fHöheRegisterItem
+            aRegister(i).Height = fHöheRegisterItem
             aRegister(i).Width = RegisterBreite
             aRegister(i).Y = y
             aRegister(i).X = seitenBreite - RegisterBreite
@@ -502,26 +502,26 @@
     Public Sub InitRegisterGDI(ByVal seitenBreite As Single, ByVal SeitenHöhe As Single, Optional ByVal RegisterBreite As Single = 0)
         ' Here Y is the top edge of each tab: tab 1 starts at 0 and tab 26 at 297 − 11.42 ≈
         ' 285.58.
-        Dim sub_HöheRegisterItem As Single = SeitenHöhe / 26
+        Dim fHöheRegisterItem As Single = SeitenHöhe / 26
         Dim y As Single
         If RegisterBreite = 0 Then RegisterBreite = m_RegisterBreite
 
         y = 0.0
         For i As Integer = 1 To 26
-            aRegister(i).Height = sub_HöheRegisterItem
+            aRegister(i).Height = fHöheRegisterItem
             aRegister(i).Width = RegisterBreite
             aRegister(i).Y = y
             aRegister(i).X = 0
-            y += sub_HöheRegisterItem
+            y += fHöheRegisterItem
         Next i
 
         y = 0.0
         For i As Integer = 1 + 26 To 52
-            aRegister(i).Height = sub_HöheRegisterItem
+            aRegister(i).Height = fHöheRegisterItem
             aRegister(i).Width = RegisterBreite
             aRegister(i).Y = y
             aRegister(i).X = seitenBreite - RegisterBreite
-            y += sub_HöheRegisterItem
+            y += fHöheRegisterItem
         Next i
     End Sub
 

@@ -14,7 +14,7 @@ Public Class clsStopUhr
     ''' <summary>
     ''' Milliseconds is only the 0–999 part of the interval, so 2.5 seconds gives 500.
     ''' </summary>
-    Public Function getIt() As Integer
+    Public Function getMilliseconds() As Integer
         Return CInt((Now.Subtract(dStart)).Milliseconds)
     End Function
 

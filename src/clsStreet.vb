@@ -487,7 +487,7 @@ Public Class clsTerrain
 
     Private m_bExcludeTransparent As Boolean
     <System.Runtime.Serialization.OnSerialized()> _
-   Private Sub BevoreSerializing(ByVal context As System.Runtime.Serialization.StreamingContext)
+   Private Sub AfterSerializing(ByVal context As System.Runtime.Serialization.StreamingContext)
 
     End Sub
     ''' <summary>

@@ -97,7 +97,7 @@ Public Class clsTextOverlay
         Dim gs As Drawing2D.GraphicsState = gr.Save()
         gr.TranslateTransform(m_Position.X, m_Position.Y)
         gr.RotateTransform(m_Winkel)
-        gr.DrawRectangle(HighLightLightCoralPen, -m_rect.Width / 2, -m_rect.Height / 2, m_rect.Width, m_rect.Height)
+        gr.DrawRectangle(HighLightDarkRedPen, -m_rect.Width / 2, -m_rect.Height / 2, m_rect.Width, m_rect.Height)
         gr.Restore(gs)
     End Sub
     Public Overrides Sub Draw(ByRef gr As Graphics)

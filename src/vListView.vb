@@ -102,7 +102,7 @@ Public Class vListView
     Public Sub ScrollToActiv()
         If m_Liste Is Nothing Then Exit Sub
         Dim re As New Rectangle(0, VBlatt1.Panel1.AutoScrollPosition.Y, VBlatt1.Panel1.ClientSize.Width, VBlatt1.Panel1.ClientSize.Height)
-        Dim y As Integer = m_Liste.bActivIsVisible(re)
+        Dim y As Integer = m_Liste.nActivScrollPos(re)
         If y <> 0 Then VBlatt1.Panel1.AutoScrollPosition = New Point(0, y)
     End Sub
 

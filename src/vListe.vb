@@ -155,7 +155,7 @@ Public Class vListe
     End Sub
 
 
-    Public Property bMayDeleteLast() As Boolean
+    Public Property bKeepLast() As Boolean
         Get
             Return bMayNotDeleteLast
         End Get
@@ -396,7 +396,7 @@ Public Class vListe
     ''' Returns top minus 8 when the active row lies outside re, so it can be scrolled into view;
     ''' otherwise returns 0.
     ''' </summary>
-    Public Function bActivIsVisible(ByRef re As Rectangle) As Integer
+    Public Function nActivScrollPos(ByRef re As Rectangle) As Integer
         ' re ist largestRect vom Control
         If m_Activ Is Nothing Then Return 0
         Dim top As Integer = CInt(m_Activ.Top)

@@ -283,7 +283,7 @@ Public Class vMap
         Else
             ' True once the pointer is found on a handle of the selected line. The hex hit-test is
             ' then skipped, so the line stays selected.
-            Dim bMoveStreet As Boolean = False
+            Dim bOverLinePoint As Boolean = False
             Select Case ProgrammModus
                 Case ProgModus.AnlegeModusHexside
                     If Not moveOverHexSideLine Is Nothing Then
@@ -293,7 +293,7 @@ Public Class vMap
                             If (moveOverHexSidePoint = -1) Then
                                 moveOverHexSidePoint = sherlock_Point(moveOverHexSideLine, e.X, e.Y, m_zoom)
                                 If moveOverHexSidePoint > -1 Then
-                                    bMoveStreet = True
+                                    bOverLinePoint = True
                                     Bild1.Invalidate()
                                 End If
                             End If
@@ -305,14 +305,14 @@ Public Class vMap
                             If (moveOverStreetPoint = -1) Then
                                 moveOverStreetPoint = sherlock_Point(moveOverStreetLine, e.X, e.Y, m_zoom)
                                 If moveOverStreetPoint > -1 Then
-                                    bMoveStreet = True
+                                    bOverLinePoint = True
                                     Bild1.Invalidate()
                                 End If
                             End If
                         End If
                     End If
             End Select
-            If Not bMoveStreet Then
+            If Not bOverLinePoint Then
                 Dim hex As clsHex = sherlock_hex(moveOverHex, e.X, e.Y, m_zoom)
                 Dim DreieckSeite As HEX_Side = HEX_Side.keineSeite
                 If Not hex Is Projekt.nullHex And Not hex Is Nothing Then

@@ -20,7 +20,7 @@ Partial Class vPercent
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.Track_Percent = New System.Windows.Forms.TrackBar()
-        Me.DegreeTXT = New System.Windows.Forms.Label()
+        Me.PercentTXT = New System.Windows.Forms.Label()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.Label2 = New System.Windows.Forms.Label()
         Me.Label3 = New System.Windows.Forms.Label()
@@ -44,16 +44,16 @@ Partial Class vPercent
         Me.Track_Percent.TickStyle = System.Windows.Forms.TickStyle.None
         Me.Track_Percent.Value = 100
         '
-        'DegreeTXT
+        'PercentTXT
         '
-        Me.DegreeTXT.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.DegreeTXT.AutoSize = True
-        Me.DegreeTXT.Location = New System.Drawing.Point(34, 6)
-        Me.DegreeTXT.Name = "DegreeTXT"
-        Me.DegreeTXT.Size = New System.Drawing.Size(33, 13)
-        Me.DegreeTXT.TabIndex = 2
-        Me.DegreeTXT.Text = "100%"
-        Me.DegreeTXT.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me.PercentTXT.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.PercentTXT.AutoSize = True
+        Me.PercentTXT.Location = New System.Drawing.Point(34, 6)
+        Me.PercentTXT.Name = "PercentTXT"
+        Me.PercentTXT.Size = New System.Drawing.Size(33, 13)
+        Me.PercentTXT.TabIndex = 2
+        Me.PercentTXT.Text = "100%"
+        Me.PercentTXT.TextAlign = System.Drawing.ContentAlignment.TopRight
         '
         'Label1
         '
@@ -103,7 +103,7 @@ Partial Class vPercent
         Me.Controls.Add(Me.Label3)
         Me.Controls.Add(Me.Label2)
         Me.Controls.Add(Me.Label1)
-        Me.Controls.Add(Me.DegreeTXT)
+        Me.Controls.Add(Me.PercentTXT)
         Me.Controls.Add(Me.Track_Percent)
         Me.Name = "vPercent"
         Me.Size = New System.Drawing.Size(166, 32)
@@ -113,7 +113,7 @@ Partial Class vPercent
 
     End Sub
     Friend WithEvents Track_Percent As System.Windows.Forms.TrackBar
-    Friend WithEvents DegreeTXT As System.Windows.Forms.Label
+    Friend WithEvents PercentTXT As System.Windows.Forms.Label
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents Label3 As System.Windows.Forms.Label
