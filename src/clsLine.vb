@@ -4,7 +4,7 @@ Imports System.Drawing
 ''' <summary>
 ''' One map curve: four control points inside hex m_Hex, leaving across the side named by
 ''' m_LineType. Each constructor sets either a street or a hexside terrain and leaves the other
-''' Nothing. The bIstSteet and bIstHexside checks rely on that.
+''' Nothing. The bIstStreet and bIstHexside checks rely on that.
 ''' </summary>
 <Serializable()> Public Class clsLine
     Private nSelctedPoint As Integer
@@ -65,10 +65,10 @@ Imports System.Drawing
     ''' True only when the street is set and the hexside is not. Otherwise the property keeps its
     ''' default of False.
     ''' </summary>
-    Private ReadOnly Property bIstSteet() As Boolean
+    Private ReadOnly Property bIstStreet() As Boolean
         Get
             If m_oHexside Is Nothing And m_oStreet Is Nothing = False Then
-                bIstSteet = True
+                bIstStreet = True
             End If
         End Get
     End Property
@@ -219,15 +219,15 @@ Imports System.Drawing
     ''' </summary>
     Public Sub Draw(ByRef gr As Graphics, width As Single)
         Dim i As Integer, gr1 As Single, r As RectangleF
-        gr1 = CSng(width * 2)
+        gr1 = width * 2
         r = New RectangleF(0, 0, gr1, gr1)
         ' The brush colour is set before filling, so the selected handle always uses
         ' HighLightSelectedColor.
         colorBrush.Color = HighLightSelectedColor
         If m_bSelected Then
             For i = 0 To UBound(m_pointsArray)
-                r.X = CSng(m_pointsArray(i).X - gr1 / 2)
-                r.Y = CSng(m_pointsArray(i).Y - gr1 / 2)
+                r.X = m_pointsArray(i).X - gr1 / 2
+                r.Y = m_pointsArray(i).Y - gr1 / 2
                 If i = nSelctedPoint Then
                     gr.FillEllipse(colorBrush, r)
                 Else
@@ -246,8 +246,8 @@ Imports System.Drawing
         colorBrush.Color = HighLightSelectedColor
 
         For i = 0 To UBound(m_pointsArray)
-            r.X = CSng(m_pointsArray(i).X - gr1 / 2)
-            r.Y = CSng(m_pointsArray(i).Y - gr1 / 2)
+            r.X = m_pointsArray(i).X - gr1 / 2
+            r.Y = m_pointsArray(i).Y - gr1 / 2
             If i = nSelctedPoint Then
                 gr.FillEllipse(colorBrush, r)
             Else
@@ -376,8 +376,7 @@ Imports System.Drawing
     ''' Adds random jitter to x and y. The vertical range r2 is √3 times the horizontal range r1.
     ''' Example: fRandomWalkHexSize 8 and fRandomWalkHexSide 0.5 give r1 = 2 and r2 ≈ 3.46.
     ''' </summary>
-    Private Sub RandomHexSidePoint(ByRef HexSide As clsHexsideTerrain, ByRef x As Single, ByRef y As Single)
-        Dim dx As Single = 2 * HexSide.vBreite
+    Private Sub RandomHexSidePoint(ByRef ter As clsHexsideTerrain, ByRef x As Single, ByRef y As Single)
         Dim r1 As Single = fRandomWalkHexSize / 2 * fRandomWalkHexSide
         Dim r2 As Single = r1 * CSng(Math.Sqrt(3))
         x = x + (WSingle(r1 * 2) - r1)
@@ -388,12 +387,12 @@ Imports System.Drawing
     ''' x and y start at 0 and collect an optional direction shift plus jitter. Then they are turned
     ''' into an absolute target by adding the current point.
     ''' </summary>
-    Public Sub RandomWalkHexSide(ByRef HexSide As clsHexsideTerrain, ByVal nP As ePunktType, ByVal dir As RichtungShift)
+    Public Sub RandomWalkHexSide(ByRef ter As clsHexsideTerrain, ByVal nP As ePunktType, ByVal dir As RichtungShift)
         Dim x As Single, y As Single
         If bShiftHexside Then
             ' Diagonal directions move dx/√3 sideways and dx vertically. Example: vBreite 10 and
             ' factor 1 give dx = 5 and dx1 ≈ 2.89.
-            Dim dx As Single = CSng(fShiftHexSideFactor * (HexSide.vBreite / 2))
+            Dim dx As Single = fShiftHexSideFactor * (ter.vBreite / 2)
             Dim dx1 As Single = dx / CSng(Math.Sqrt(3))
             Dim dx2 As Single = dx
             Select Case dir
@@ -411,14 +410,14 @@ Imports System.Drawing
         Select Case nP
             Case ePunktType._start
                 nSelctedPoint = 0
-                If bRandomHexsideFactor Then RandomHexSidePoint(HexSide, x, y)
+                If bRandomHexsideFactor Then RandomHexSidePoint(ter, x, y)
                 x += m_pointsArray(nSelctedPoint).X
                 y += m_pointsArray(nSelctedPoint).Y
                 ' Zoom 1 means the target is already in map coordinates and is not scaled.
                 MoveHexSideLine(x, y, 1)
             Case ePunktType._ohne
                 nSelctedPoint = 1
-                If bRandomHexsideFactor Then RandomHexSidePoint(HexSide, x, y)
+                If bRandomHexsideFactor Then RandomHexSidePoint(ter, x, y)
                 x += m_pointsArray(nSelctedPoint).X
                 y += m_pointsArray(nSelctedPoint).Y
                 MoveHexSideLine(x, y, 1)
@@ -427,13 +426,13 @@ Imports System.Drawing
                 ' point 1 alone.
                 x = 0 : y = 0
                 nSelctedPoint = 2
-                If bRandomHexsideFactor Then RandomHexSidePoint(HexSide, x, y)
+                If bRandomHexsideFactor Then RandomHexSidePoint(ter, x, y)
                 x += m_pointsArray(nSelctedPoint).X
                 y += m_pointsArray(nSelctedPoint).Y
                 MoveHexSideLine(x, y, 1)
             Case ePunktType._end
                 nSelctedPoint = 3
-                If bRandomHexsideFactor Then RandomHexSidePoint(HexSide, x, y)
+                If bRandomHexsideFactor Then RandomHexSidePoint(ter, x, y)
                 x += m_pointsArray(nSelctedPoint).X
                 y += m_pointsArray(nSelctedPoint).Y
                 MoveHexSideLine(x, y, 1)
@@ -447,7 +446,6 @@ Imports System.Drawing
     ''' rounds half to even: d = 1.25 gives CInt(2.5) = 2, and d = 2.5 gives 5.
     ''' </summary>
     Private Sub RandomStreetPoint(ByRef stra As clsStreet, ByRef x As Single, ByRef y As Single)
-        Dim dx As Single = 2 * stra.vBreite
         Dim d As Single = fRandomWalkStreet
 
         x = WX(CInt(d * 2)) - d
@@ -528,7 +526,7 @@ Imports System.Drawing
     ''' </summary>
     Public Sub MoveStreetLine(ByVal X As Single, ByVal Y As Single, zoom As Single)
         ' Does nothing for a hexside line or for a line with neither reference set.
-        If bIstSteet Then
+        If bIstStreet Then
             If bStartOderEndPunktSelected Then
                 ' The start point is a junction shared by every line of this hex on the same
                 ' street. This line is not moved directly here; it moves through its own entry in
@@ -631,7 +629,7 @@ Imports System.Drawing
     ''' Same junction logic as MoveStreetLine, applied to the Street2Lines of each hex.
     ''' </summary>
     Public Sub MoveStreet2Line(ByVal X As Single, ByVal Y As Single, zoom As Single)
-        If bIstSteet Then
+        If bIstStreet Then
             If bStartOderEndPunktSelected Then
                 If bStartPunktSelected Then
                     If m_Hex.Street2Lines(eLineType.rechts) Is Nothing = False Then
@@ -789,14 +787,13 @@ Imports System.Drawing
     ''' </summary>
     Public Sub add()
         If nLastSelectedPoint > 0 Then
-            Dim pt As New PointF, nP As Integer, nPvorher As Integer
+            Dim pt As New PointF, nP As Integer
             nP = (nLastSelectedPoint)
-            nPvorher = (nP - 1)
 
             ' Offset by 20 on each axis, and Math.Abs keeps the result non-negative. Example: (10,
             ' 50) gives (10, 30).
-            pt.X = CSng(Math.Abs(m_pointsArray(nP).X - 20))
-            pt.Y = CSng(Math.Abs(m_pointsArray(nP).Y - 20))
+            pt.X = Math.Abs(m_pointsArray(nP).X - 20)
+            pt.Y = Math.Abs(m_pointsArray(nP).Y - 20)
             addPoint(pt, nP)
         End If
     End Sub
