@@ -51,7 +51,7 @@ Partial Public Class FRMMain
         DruckSeitenPen.DashStyle = Drawing2D.DashStyle.Dash
 
         ' Four dash pattern entries: 10 on, 10 off, repeated.
-        DruckSeitenPen.DashPattern = New Single() {10 * 1, 10 * 1, 10 * 1, 10 * 1}
+        DruckSeitenPen.DashPattern = New Single() {10, 10, 10, 10}
 
         PrintMenuesEnableDisable(False)
 

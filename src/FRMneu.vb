@@ -183,8 +183,8 @@ Public Class FRMneu
   Dim MoegWidth, MoegHeight As Long
   Dim file_Size_MB As Single
 
-      MoegWidth = CLng(MaxFeldBreite * CType(multi, Single))
-      MoegHeight = CLng(MaxFeldHöhe * CType(multi, Single))
+      MoegWidth = CLng(MaxFeldBreite * multi)
+      MoegHeight = CLng(MaxFeldHöhe * multi)
 
       ' Each side of the 4x export is capped at 16100 pixels.
       If MoegWidth <= 16100 And MoegHeight <= 16100 Then

@@ -1,7 +1,7 @@
 'Alle Sub-, Function- und Deklarationen müssen in Modulen stehen!
 Module Functions
 
-#Region "XXX Klasse und Serialisier-Funktionen"
+#Region "Klasse und Serialisier-Funktionen"
     Sub DeleteXML(ByRef v As vItem)
         DeleteFile(v.sName & ".xml")
     End Sub
@@ -65,8 +65,7 @@ Module Functions
 
         Dim fs As New IO.FileStream(v.sName & ".xml", IO.FileMode.Open)
         Dim xs As System.Xml.Serialization.XmlSerializer
-        Dim cls1() As Type = v.MyTypes()
-        xs = New System.Xml.Serialization.XmlSerializer(GetType(vItem), cls1)
+        xs = New System.Xml.Serialization.XmlSerializer(GetType(vItem), v.MyTypes())
 
         ' Deserialize this class, and close the FileStream.
         Dim v1 As vItem = xs.Deserialize(fs)
@@ -85,12 +84,10 @@ Module Functions
     End Sub
 
     Function getTypeAsString(ByRef o As Object) As String
-        Dim t As Type = o.GetType
-        Return t.Name
+        Return o.GetType.Name
     End Function
     Function getTypeOf(ByRef o As Object) As String
-        Dim t As Type = o.GetType
-        Return t.Name
+        Return o.GetType.Name
     End Function
     ''' <summary>
     ''' For types without their own ToString, this is the full type name.
@@ -259,7 +256,7 @@ Module Functions
         End If
     End Function
     Public Function randomColor() As Color
-        Return ColorTranslator.FromWin32(Int((2147483647 * Rnd()) + 1))
+        Return ColorTranslator.FromWin32(Int((Integer.MaxValue * Rnd()) + 1))
     End Function
 
     Public Function ColorFromRGB(ByVal Rot As Integer, ByVal Grün As Integer, ByVal Blau As Integer) As Color

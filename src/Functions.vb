@@ -318,8 +318,7 @@ Partial Module Functions
     Public Function FileNameOhneEndung(ByVal fileName As String) As String
         Dim s As String()
         s = Split(fileName, ".", -1, CompareMethod.Text)
-        Dim sOhneEndung As String = s(0)
-        Return sOhneEndung
+        Return s(0)
     End Function
     ''' <summary>
     ''' Text after the last dot: "a.b.png" gives "png"; a name without a dot comes back whole.
@@ -327,8 +326,7 @@ Partial Module Functions
     Public Function FileEndungOhneName(ByVal fileName As String) As String
         Dim s As String()
         s = Split(fileName, ".", -1, CompareMethod.Text)
-        Dim sEndung As String = s(UBound(s))
-        Return sEndung
+        Return s(UBound(s))
     End Function
     ''' <summary>
     ''' The backslash is not replaced, so separators in a path pass through.

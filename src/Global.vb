@@ -236,19 +236,16 @@ Module [Global]
     End Function
 
     Public Function EinDrittelPunkt(ByVal p1 As PointF, ByVal p2 As PointF) As PointF
-        Dim p As New PointF(p1.X + (p2.X - p1.X) / 3.0!, p1.Y + (p2.Y - p1.Y) / 3.0!)
-        Return p
+        Return New PointF(p1.X + (p2.X - p1.X) / 3.0!, p1.Y + (p2.Y - p1.Y) / 3.0!)
     End Function
 
     Public Function ZweiDrittelPunkt(ByVal p1 As PointF, ByVal p2 As PointF) As PointF
-        Dim p As New PointF(p1.X + (p2.X - p1.X) / 3.0! * 2, p1.Y + (p2.Y - p1.Y) / 3.0! * 2)
-        Return p
+        Return New PointF(p1.X + (p2.X - p1.X) / 3.0! * 2, p1.Y + (p2.Y - p1.Y) / 3.0! * 2)
     End Function
 
 
     Public Function MittelPunkt(ByVal p1 As PointF, ByVal p2 As PointF) As PointF
-        Dim p As New PointF((p1.X + p2.X) / 2.0!, (p1.Y + p2.Y) / 2.0!)
-        Return p
+        Return New PointF((p1.X + p2.X) / 2.0!, (p1.Y + p2.Y) / 2.0!)
     End Function
 
 
@@ -611,15 +608,14 @@ Module [Global]
                     Return HEX_Side.Side_NW
                 End If
         End Select
-        Return CType(Nothing, HEX_Side)
+        Return HEX_Side.keineSeite
 
     End Function
     Public Function sherlock_Point(ByRef line As clsLine, ByVal X As Single, ByVal Y As Single, ByVal zoom As Single) As Integer
         If line Is Nothing Then
             Return 0
         End If
-        Dim p As New PointF(X * (1 / zoom), Y * (1 / zoom))
-        Return line.selectPoint(p)
+        Return line.selectPoint(New PointF(X * (1 / zoom), Y * (1 / zoom)))
     End Function
 
     Private Sub _BleistiftPunktAnspitz()

@@ -765,13 +765,13 @@ Partial Public Class clsHex
         ' Süd_Links 2, West 3.
         Select Case spine
             Case HEX_Spine.Spine_Ost
-                Return EckenArray(4)
+                Return EckenArray(HEX_Ecke.untenlinks)
             Case HEX_Spine.Spine_Süd_Rechts
-                Return EckenArray(5)
+                Return EckenArray(HEX_Ecke.mittelinks)
             Case HEX_Spine.Spine_Süd_Links
-                Return EckenArray(2)
+                Return EckenArray(HEX_Ecke.mitterechts)
             Case HEX_Spine.Spine_West
-                Return EckenArray(3)
+                Return EckenArray(HEX_Ecke.untenrechts)
 
         End Select
 

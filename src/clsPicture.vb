@@ -59,8 +59,7 @@ Imports System.Runtime.Serialization
   Public Sub New(ByVal sFilename As String, ByVal _PicOverlayArt As ePictureOverlayArt)
     m_PictureOverlayArt = _PicOverlayArt
     If m_PictureOverlayArt <> ePictureOverlayArt.Background Then
-      Dim img As Image = Functions.GetTransparentImageFromFile(sFilename)
-      Functions.make5TransparentImages(m_Image, img)
+      Functions.make5TransparentImages(m_Image, Functions.GetTransparentImageFromFile(sFilename))
     Else
       ' Backgrounds are loaded once without transparent variants, so only slot 0 is filled.
       Functions.GetImageFromFile(sFilename, m_Image(0))

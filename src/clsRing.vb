@@ -103,8 +103,7 @@ Public Class clsRing
     Public ReadOnly Property Count() As Integer
 
         Get
-            Dim N As Integer = m_Ring.Count
-            Return N
+            Return m_Ring.Count
         End Get
     End Property
 

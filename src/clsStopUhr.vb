@@ -15,7 +15,7 @@ Public Class clsStopUhr
     ''' Milliseconds is only the 0–999 part of the interval, so 2.5 seconds gives 500.
     ''' </summary>
     Public Function getMilliseconds() As Integer
-        Return CInt((Now.Subtract(dStart)).Milliseconds)
+        Return Now.Subtract(dStart).Milliseconds
     End Function
 
     Public Function getText() As String

@@ -225,9 +225,7 @@ Public MustInherit Class vItem
         ' three characters of the second part, so "Outer+abcXyz" gives "t_Xyz". Without a "+",
         ' a(1) throws IndexOutOfRangeException.
         Dim a() As String = Split(ToString, "+")
-        Dim b As String = "t_" & Mid(a(1), 4)
-
-        Return b
+        Return "t_" & Mid(a(1), 4)
     End Function
 
     Public Function sCreateSQL() As String

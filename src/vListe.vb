@@ -280,8 +280,7 @@ Public Class vListe
     Public ReadOnly Property sMehrzahl() As String
 
         Get
-            Dim s As String = m_sMehrzahl
-            Return s
+            Return m_sMehrzahl
         End Get
     End Property
 
@@ -290,8 +289,7 @@ Public Class vListe
     '
     Public ReadOnly Property sEinzahl() As String
         Get
-            Dim s As String = m_sEinzahl
-            Return s
+            Return m_sEinzahl
         End Get
     End Property
 
@@ -377,7 +375,7 @@ Public Class vListe
             v.Height = 20 ' TitelHeight
             v.Width = fZeilenBreite
             v.Top = fDrawPosTop
-            v.Left = 2 ' fDrawPosLeft
+            v.Left = fDrawPosLeft
 
             fDrawPosTop += v.Height + fZeilenAbstand
             If v Is ActivItem Then
@@ -400,7 +398,7 @@ Public Class vListe
         ' re ist largestRect vom Control
         If m_Activ Is Nothing Then Return 0
         Dim top As Integer = CInt(m_Activ.Top)
-        Dim bot As Integer = CInt(m_Activ.Top + m_Activ.Height + 2) '2 fZeilenAbstand
+        Dim bot As Integer = CInt(m_Activ.Top + m_Activ.Height + fZeilenAbstand)
         If re.Top + top < 0 Then Return top - 8
         If bot - (re.Height - re.Top) > 0 Then Return top - 8
         Return 0

@@ -58,8 +58,7 @@ Public Class vMiniMap
         p_X *= 1 / Faktor
         p_y *= 1 / Faktor
 
-        Dim qH As clsHex = sherlock_hex(Nothing, p_X, p_y, 1)
-        vEineMap.CenterMapOnHex(qH)
+        vEineMap.CenterMapOnHex(sherlock_hex(Nothing, p_X, p_y, 1))
         MakeHelp("Minimap")
     End Sub
 
