@@ -792,8 +792,8 @@ Partial Public Class FRMMain
 
     Private Sub VBreite_Street2_Breite_ValueChanged() Handles VBreite_Street2.Breite_ValueChanged
         ' The border width is capped at twice the road width. For example, with road 4 a border of
-        ' 9 becomes 8. The cap is checked only when the border value changes, not when the road
-        ' width changes.
+        ' 9 becomes 8. The road width's own handler checks the same cap when the road width
+        ' changes.
         If VBreite_Street2.NumUpDown_Breite.Value > (2 * VBreite_Street.NumUpDown_Breite.Value) Then VBreite_Street2.NumUpDown_Breite.Value = 2 * VBreite_Street.NumUpDown_Breite.Value
     End Sub
 End Class

@@ -40,17 +40,16 @@ Partial Public Class FRMMain
     Friend WithEvents LBLRandomStreet As System.Windows.Forms.Label
 
     ''' <summary>
-    ''' Public and never initialized here, so both stay Nothing until some other code assigns them.
-    ''' Check for Nothing before use.
+    ''' Both are made in FRMMain_Load.
     ''' </summary>
     Public TextFRM As FRMText
     Public EditHexgridFRM As FRMEditHexgrid
 
     ''' <summary>
-    ''' Starts True, so event handlers are active from construction on. A False value is meant to
-    ''' let code change control values without its own handlers reacting to them.
+    ''' True while a handler is at work, so the control values it changes do not start other
+    ''' handlers, which return at once. Starts True until FRMMain_Load sets it False.
     ''' </summary>
-    Private bOnEvent As Boolean = True ' EVENTs are active
+    Private bOnEvent As Boolean = True ' an EVENT is active
     ''' <summary>
     ''' Starts True, and field initializers run before the constructor body, so it is already True
     ''' while InitializeComponent runs. Designer property assignments there can raise control
