@@ -142,7 +142,7 @@ Public Class FRMTerrainSelect
         Bild1.Invalidate()
 
     End Sub
-    Private Sub CHKCenerdots_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CHKCenterdots.CheckedChanged
+    Private Sub CHKCenterdots_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CHKCenterdots.CheckedChanged
         bMitCenterdots = CHKCenterdots.Checked
         Bild1.Invalidate()
 
